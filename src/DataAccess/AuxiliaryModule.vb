@@ -1,0 +1,5 @@
+Namespace DataAccess
+Public Class AuxiliaryModule
+    Inherits ProductInfo
+End Class
+End Namespace

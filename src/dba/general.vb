@@ -1,0 +1,9 @@
+Namespace dba
+    ''' <summary>
+    ''' Adds no members of its own; everything comes from pro.
+    ''' </summary>
+    Public Class general
+        Inherits pro
+
+    End Class
+End Namespace

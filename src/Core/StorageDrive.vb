@@ -808,7 +808,7 @@ Public Class StorageDrive
                     Dim bus As Integer = Runtime.InteropServices.Marshal.ReadInt32(desc, 28)                                ' BusType
                     ' Only the low byte is used for the enum lookup. A value not defined in
                     ' STORAGE_BUS_TYPE makes GetName return Nothing, which gives "Unknown".
-                    info.InterfaceType = If([Enum].GetName(GetType(StorageBusKinds.STORAGE_BUS_TYPE), CByte(bus And 255)), "Unknown")
+                    info.InterfaceType = If([Enum].GetName(GetType(DataAccess.BusInfo.STORAGE_BUS_TYPE), CByte(bus And 255)), "Unknown")
                 End If
             Finally
                 Runtime.InteropServices.Marshal.FreeHGlobal(query)

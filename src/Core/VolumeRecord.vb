@@ -1,8 +1,8 @@
 Namespace Core
 ''' <summary>
-''' This class adds no members to DiskUnitInfo.
+''' This class adds no members to DataAccess.DiskInfo.
 ''' </summary>
 Public Class VolumeRecord
-    Inherits DiskUnitInfo
+    Inherits DataAccess.DiskInfo
 End Class
 End Namespace

@@ -336,7 +336,7 @@ Public Class DatabaseLicense
                 ' The licence is fetched before the local database check. If the call exits early,
                 ' dbd_Initiated stays False and the next construction retries everything.
                 Dim DT As DataTable = api.dbd_GetLicense(AppConfig.ComputerSerial, SystemUtils.PrivateIP(), dbd_Email, dbd_Serial, 1, 0)
-                If IsNothing(DT(0)) Then
+                If DT.Rows.Count = 0 Then
                     Exit Function
                 End If
                 SystemUtils.PopulateObjectFromTable("dba.dbd", DT)

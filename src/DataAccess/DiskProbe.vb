@@ -10,7 +10,7 @@ Namespace DataAccess
 ''' caller sees whatever the most recent IsBusSCM call stored.
 ''' </summary>
 Public Class DiskProbe
-  Inherits DriveSignature
+  Inherits Core.DiskNative
 
 
 #Region "ROOT/cimv2/class/Win32_DiskDrive"
@@ -566,7 +566,7 @@ Public Class DiskProbe
     Return False
   End Function
   Sub New()
-    ' Every instance passes the same fixed arguments to DriveSignature, whatever disk is later
+    ' Every instance passes the same fixed arguments to DiskNative, whatever disk is later
     ' probed.
     MyBase.New(False, &H63)
   End Sub

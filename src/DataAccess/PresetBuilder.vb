@@ -407,7 +407,7 @@ Public Class PresetBuilder
         ' blockalign of both sequential settings objects.
         Dim ClusterSizeInBytes As Long = 4096
         If Not IsNothing(DriveLetter) And DriveLetter <> "" Then
-            ClusterSizeInBytes = DriveSignature.GetClusterSize(DriveLetter)
+            ClusterSizeInBytes = Core.DiskNative.GetClusterSize(DriveLetter)
         End If
 
 #End Region

@@ -47,7 +47,7 @@ Public Class RuntimeHost
             If Not SystemUtils.IsAdminMode Then
                 Console.WriteLine("Some limitations will apply ... No internet publishing is possible.")
             End If
-            Dim Fresher = New Global.dba.api.api
+            Dim Fresher = New Global.DataAccess.api.api
             SystemUtils.PopulateObjectFromTable("dba.dba", Fresher.dba_Get(Nothing))
             dba_Initiated = True
 

@@ -1,9 +1,9 @@
 Namespace dba
     ''' <summary>
-    ''' Adds no members of its own; everything comes from pro.
+    ''' Adds no members of its own; everything comes from DataAccess.Profile2.
     ''' </summary>
     Public Class database
-        Inherits pro
+        Inherits DataAccess.Profile2
 
     End Class
 End Namespace

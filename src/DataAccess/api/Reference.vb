@@ -502,4 +502,55 @@ Namespace DataAccess.api
         End Property
     End Class
     
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
+    Public Delegate Sub HelloWorldCompletedEventHandler(ByVal sender As Object, ByVal e As HelloWorldCompletedEventArgs)
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
+    Public Delegate Sub NowDateAndTimeUTCCompletedEventHandler(ByVal sender As Object, ByVal e As NowDateAndTimeUTCCompletedEventArgs)
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
+    Public Delegate Sub dba_OLD_GetCompletedEventHandler(ByVal sender As Object, ByVal e As dba_OLD_GetCompletedEventArgs)
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
+    Public Delegate Sub dba_GetCompletedEventHandler(ByVal sender As Object, ByVal e As dba_GetCompletedEventArgs)
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
+    Public Delegate Sub Get_PublicIPCompletedEventHandler(ByVal sender As Object, ByVal e As Get_PublicIPCompletedEventArgs)
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
+    Public Delegate Sub dbd_GetLicenseCompletedEventHandler(ByVal sender As Object, ByVal e As dbd_GetLicenseCompletedEventArgs)
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code")>  _
+    Public Class dst_GetLicenseCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        '<remarks/>
+        Public ReadOnly Property Result() As System.Data.DataTable
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),System.Data.DataTable)
+            End Get
+        End Property
+    End Class
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
+    Public Delegate Sub dst_GetLicenseCompletedEventHandler(ByVal sender As Object, ByVal e As dst_GetLicenseCompletedEventArgs)
 End Namespace

@@ -131,4 +131,8 @@ Namespace DataAccess.api.dba.dbd
         End Property
     End Class
 
+
+    '<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.9037.0")>  _
+    Public Delegate Sub dba_dbdCompletedEventHandler(ByVal sender As Object, ByVal e As dba_dbdCompletedEventArgs)
 End Namespace

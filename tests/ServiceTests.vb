@@ -50,3 +50,71 @@ Public Class ServiceTests
         Assert.Equal("Some Error occurred generating the website", New BenchmarkCollection().Upload())
     End Sub
 End Class
+
+' J19, J20, J21: sign-up, this machine's record, OS build and environment.
+Public Class AccountTests
+    Private Shared Function SentKey(ByVal email As String) As String
+        Dim line = IO.File.ReadAllLines(Environment.GetEnvironmentVariable("SERVICE_LOG")).Last(Function(l) l.StartsWith("verification key for " & email & ": "))
+        Return line.Substring(line.LastIndexOf(" ") + 1)
+    End Function
+
+    <Fact>
+    Public Sub SignUp_SendsAKey_ChecksIt_CreatesTheUser_AndBlocksTheFourthRequest()
+        Dim email As String = "signup@example.org"
+        Assert.Equal("-", Answering(Function() StorageDevice.SignUpToDBD(email, "pw")))
+        Dim key As Long = CLng(SentKey(email))
+        Assert.True(StorageDevice.IsEmailVerificationKeyValid(email, key))
+        Assert.Equal("E", Answering(Function() StorageDevice.SignUpToDBD(email, "pw", If(key = 999999, 100000, key + 1))))
+        Dim user As String = StorageDevice.SignUpToDBD(email, "pw", key)
+        Assert.Matches("^[0-9]+\|signup@example\.org", user)
+        Assert.Equal(user.Split("|"c)(0), StorageDevice.SignUpToDBD(email, "pw", key).Split("|"c)(0))
+        Assert.Equal("-", Answering(Function() StorageDevice.SignUpToDBD(email, "pw")))
+        Assert.Equal("-", Answering(Function() StorageDevice.SignUpToDBD(email, "pw")))
+        Assert.Equal("B", Answering(Function() StorageDevice.SignUpToDBD(email, "pw")))
+
+        Dim grant As DataTable = StorageDevice.SignUpAndSetDefaultLicense(CUInt(user.Split("|"c)(0)), "pw")
+        Assert.Equal(0, CInt(grant.Rows(0)("dba.dbd.dst.ID")))
+    End Sub
+
+    <Fact>
+    Public Sub MachineRecord_IsRegisteredAndItsProductRecordLoads()
+        Dim machine As New DatabaseLicense(1, "SER-J20", "owner@example.org", "203.0.113.9", "10.1.2.3", 1, 0)
+        Assert.True(machine.dba_dbd_ID > 0)
+        Assert.Equal("SER-J20", machine.dba_dbd_ComputerSerial)
+        Assert.Equal("owner@example.org", machine.dba_dbd_Email)
+        Assert.Equal("203.0.113.9", machine.dba_dbd_PublicIP)
+        Assert.Equal("10.1.2.3", machine.dba_dbd_PrivateIP)
+        Assert.Null(machine.dba_dbd_Serial)
+        Assert.Equal(DatabaseLicense.dbd_e_License.Locked, CType(machine.dba_dbd_License_ID, DatabaseLicense.dbd_e_License))
+        Assert.Equal(machine.dba_dbd_ID, New DatabaseLicense(1, "SER-J20", "", "203.0.113.9", "10.1.2.3", 1, 0).dba_dbd_ID)
+
+        Dim product As New StorageDevice(machine.dba_dbd_ID)
+        Assert.Equal(machine.dba_dbd_ID, product.dba_dbd_ID)
+        Assert.Equal("owner@example.org", product.dba_dbd_dst_Email)
+        Assert.Throws(Of IndexOutOfRangeException)(Function() New StorageDevice(999999))
+    End Sub
+
+    Private Shared Function Build(ByVal dbdId As Integer, ByVal serial As String, ByVal osName As String, ByVal buildId As Integer) As BuildInfo
+        Return New BuildInfo(dbdId, 0, "", serial, "", "", "", "AM5", "Ryzen 7", False, True, True, "AMD", "AMD", "X670", "AMD", "AMD", "B650", "ASUS", "ASUS", "1", osName, 10, 0, 19045, buildId, "22H2", "GPU", "RTX", "NVIDIA", "NV", 8388608, "DDR5", "26", 33554432, 4, 2, 36, 3000, 6000, 48000)
+    End Function
+
+    <Fact>
+    Public Sub BuildInfo_HoldsTheIdsTheServiceGave()
+        Dim first As BuildInfo = Build(1, "SER-J21", "Windows 10", 100)
+        Dim again As BuildInfo = Build(1, "SER-J21", "Windows 10", 101)
+        Dim other As BuildInfo = Build(1, "SER-J21-B", "Windows 11", 100)
+        Assert.Equal(first.dba_dbd_env_ID, again.dba_dbd_env_ID)
+        Assert.NotEqual(first.dba_dbd_env_ID, other.dba_dbd_env_ID)
+        Assert.Equal(first.ItemId, again.ItemId)
+        Assert.NotEqual(first.ItemId, other.ItemId)
+        Assert.Equal(101, again.BuildId)
+        Assert.Equal("22H2", again.BuildFeatureId)
+        Assert.Equal(19045L, again.OsComponentId)
+        Assert.Equal("48000", again.dba_dbd_env_ram_Bandwidth)
+        Assert.Equal(first.dba_enu_cpu_sct_ID, other.dba_enu_cpu_sct_ID)
+
+        Dim anonymous As BuildInfo = Build(3, "SER-J21", "Windows 10", 100)
+        Assert.Equal(3, anonymous.dba_dbd_ID)
+        Assert.Equal(first.ItemId, anonymous.ItemId)
+    End Sub
+End Class

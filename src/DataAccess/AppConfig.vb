@@ -13,7 +13,7 @@ Public Class AppConfig
     Private Const cfg_v_mi As Byte = 0
     Private Const vNET As String = "46"
     Private Const xte As String = "exe"
-    Public Shared EnglishOnlyCultureAsForDecimals As System.Globalization.CultureInfo = New System.Globalization.CultureInfo("en-EN")
+    Public Shared EnglishOnlyCultureAsForDecimals As System.Globalization.CultureInfo = New System.Globalization.CultureInfo("en-US")
     Private Shared MachineTag As String = "abd_" + Environment.MachineName
     ''' <summary>
     ''' Falls back to an empty string so ToHex never receives Nothing.
@@ -59,7 +59,13 @@ Public Class AppConfig
         Next
         Return Nothing
     End Function
+    ''' <summary>
+    ''' The user setting dba_root_path, else the application folder, ending with a separator
+    ''' because callers append "db/dbd/" to it.
+    ''' </summary>
     Private Shared Function GetRootPath() As String
+        Dim root As String = If(String.IsNullOrEmpty(Settings_dba_root_path), AppDomain.CurrentDomain.BaseDirectory, Settings_dba_root_path)
+        Return If(root.EndsWith(Path.DirectorySeparatorChar), root, root & Path.DirectorySeparatorChar)
     End Function
 
     Public Shared ReadOnly Property IsWindows64B As Boolean = CheckIs64Bit()

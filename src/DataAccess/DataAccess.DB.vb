@@ -339,7 +339,7 @@ Public Class DatabaseLicense
                 If DT.Rows.Count = 0 Then
                     Exit Function
                 End If
-                SystemUtils.PopulateObjectFromTable("dba.dbd", DT)
+                SystemUtils.PopulateObjectFromTable("DataAccess.DatabaseLicense", DT)
                 Dim dbd_LicenseVal As Byte = DT.Rows(0)("dba.dbd.License")
                 ' Any byte from the service is stored as-is, including values outside 0–5, because
                 ' Visual Basic enums do not range-check.

@@ -48,7 +48,7 @@ Public Class RuntimeHost
                 Console.WriteLine("Some limitations will apply ... No internet publishing is possible.")
             End If
             Dim Fresher = New Global.DataAccess.api.api
-            SystemUtils.PopulateObjectFromTable("dba.dba", Fresher.dba_Get(Nothing))
+            SystemUtils.PopulateObjectFromTable("DataAccess.RuntimeHost", Fresher.dba_Get(Nothing))
             dba_Initiated = True
 
             Console.WriteLine("")

@@ -23,7 +23,7 @@ Module ServiceStub
     ''' <summary>
     ''' Each upload: its arguments, then the volumes and partitions sent for it.
     ''' </summary>
-    Private ReadOnly Uploads As New List(Of List(Of Dictionary(Of String, String)))
+    Private ReadOnly Uploads As New List(Of List(Of Args))
     Private ReadOnly Rng As New Random()
 
     Sub Main(ByVal args As String())
@@ -57,7 +57,7 @@ Module ServiceStub
         Dim doc As New XmlDocument()
         doc.Load(ctx.Request.InputStream)
         Dim operation As XmlElement = doc.GetElementsByTagName("Body", SoapNs)(0).ChildNodes.OfType(Of XmlElement)().First()
-        Dim a As New Dictionary(Of String, String)
+        Dim a As New Args
         For Each e As XmlElement In operation.ChildNodes.OfType(Of XmlElement)()
             a(e.LocalName) = e.InnerText
         Next
@@ -88,7 +88,7 @@ Module ServiceStub
         ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
     End Sub
 
-    Private Function Answer(ByVal operation As String, ByVal a As Dictionary(Of String, String), ByVal caller As String) As Object
+    Private Function Answer(ByVal operation As String, ByVal a As Args, ByVal caller As String) As Object
         Select Case operation
             Case "Get_PublicIP"
                 Return caller
@@ -124,7 +124,7 @@ Module ServiceStub
             Case "dba_dbd_env_osm_com_bui_IINEOU", "dba_dbd_env_osm_com_bui_IINEOU_Anonymous"
                 Return Environment(a, operation.EndsWith("_Anonymous"), caller)
             Case "dba_dbd_env_osm_com_dui_bes_prs_cre_ars_IOUAIB"
-                Uploads.Add(New List(Of Dictionary(Of String, String)) From {a})
+                Uploads.Add(New List(Of Args) From {a})
                 Return True
             Case "dba_dbd_env_osm_com_dui_bes_vol_I", "dba_dbd_env_osm_com_dui_bes_vol_par_I"
                 Dim upload = Uploads.LastOrDefault(Function(u) u(0)("dba_dbd_ID") = a("dba_dbd_ID") AndAlso u(0)("dba_dbd_env_ID") = a("dba_dbd_env_ID"))
@@ -162,7 +162,7 @@ Module ServiceStub
     ''' Inserts or updates the environment of a machine (by its serial, or by the id an anonymous
     ''' caller sends) and links the OS build to it; names get ids in the order they are first sent.
     ''' </summary>
-    Private Function Environment(ByVal a As Dictionary(Of String, String), ByVal anonymous As Boolean, ByVal caller As String) As DataTable
+    Private Function Environment(ByVal a As Args, ByVal anonymous As Boolean, ByVal caller As String) As DataTable
         Dim env = Environments.FirstOrDefault(Function(e) If(anonymous, CStr(e("dba.dbd.env.ID")) = a("dba_dbd_env_id"), CStr(e("dba.dbd.env.ComputerSerial")) = a("dba_dbd_ComputerSerial")))
         If env Is Nothing Then
             env = New Dictionary(Of String, Object) From {{"dba.dbd.env.ID", Environments.Count + 1}, {"dba.dbd.env.ComputerSerial", a("dba_dbd_ComputerSerial")}, {"dba.dbd.env.Created", Date.UtcNow}}
@@ -212,3 +212,19 @@ Module ServiceStub
         Return t
     End Function
 End Module
+
+''' <summary>
+''' The arguments of a call by name; one that the client left out (a null) reads Nothing.
+''' </summary>
+Class Args
+    Inherits Dictionary(Of String, String)
+
+    Default Public Shadows Property Item(ByVal name As String) As String
+        Get
+            Return If(ContainsKey(name), MyBase.Item(name), Nothing)
+        End Get
+        Set(ByVal value As String)
+            MyBase.Item(name) = value
+        End Set
+    End Property
+End Class

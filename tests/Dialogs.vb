@@ -1,18 +1,18 @@
 ''' <summary>
-''' Answers the message and input boxes a call opens (under Xvfb), by pressing Return in every
-''' visible window, after typing the text given, until the call returns.
+''' Answers the message and input boxes a call opens (under Xvfb) with xdotool: once a window shows,
+''' types the text given into it, then presses Return, until the call returns.
 ''' </summary>
 Friend Module Dialogs
     Friend Function Answering(Of T)(ByVal run As Func(Of T), Optional ByVal typed As String = Nothing) As T
         Dim done As Boolean = False
-        Dim keys As String = If(typed Is Nothing, "", "type --window %@ " & typed & " ") & "key --window %@ Return"
         Dim answerer As New Threading.Thread(
             Sub()
                 While Not done
                     Threading.Thread.Sleep(300)
-                    Using p = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name . " & keys) With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardOutput = True})
-                        p.WaitForExit()
-                    End Using
+                    If Not XDoTool("") Then Continue While
+                    If typed IsNot Nothing Then XDoTool("key --window %1 " & String.Join(" ", typed.Select(Function(c) CStr(c))))
+                    Threading.Thread.Sleep(300)
+                    XDoTool("key --window %1 Return")
                 End While
             End Sub) With {.IsBackground = True}
         answerer.Start()
@@ -22,5 +22,15 @@ Friend Module Dialogs
             done = True
             answerer.Join()
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Runs the command on the visible top-level windows; False when there is none.
+    ''' </summary>
+    Private Function XDoTool(ByVal command As String) As Boolean
+        Using p = Process.Start("xdotool", "search --onlyvisible --maxdepth 1 --name . " & command)
+            p.WaitForExit()
+            Return p.ExitCode = 0
+        End Using
     End Function
 End Module

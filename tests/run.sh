@@ -7,7 +7,7 @@ cd "$(dirname "$0")/.."
 dotnet build tests/Tests.vbproj -nologo -v q || exit 1
 dotnet build stubs/ServiceStub/ServiceStub.vbproj -nologo -v q -o stubs/bin || exit 1
 dotnet build stubs/System.Management/System.Management.vbproj -nologo -v q -o stubs/bin/wmi || exit 1
-export MONO_PATH=$PWD/stubs/bin/wmi
+export MONO_PATH=$PWD/stubs/bin/wmi PATH=$PWD/stubs/bin/tools:$PATH
 mono stubs/bin/ServiceStub.exe 8731 >stubs/bin/service.log 2>&1 &
 stub=$!
 trap 'kill $stub 2>/dev/null' EXIT
@@ -19,7 +19,7 @@ cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/n
 cp "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe "$bin"/
 cp "$bin"/Tests.dll.config "$bin"/xunit.console.exe.config
 out=$(mktemp)
-SERVICE_LOG=$PWD/stubs/bin/service.log xvfb-run -a mono "$bin"/xunit.console.exe "$bin"/Tests.dll -noshadow -appdomains denied 2>&1 | tee "$out"
+SERVICE_LOG=$PWD/stubs/bin/service.log xvfb-run -a mono "$bin"/xunit.console.exe "$bin"/Tests.dll -noshadow -appdomains denied -parallel none 2>&1 | tee "$out"
 summary=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' "$out" | tail -1)
 rm -f "$out"
 read -r total errors failed skipped <<<"$(echo "$summary" | grep -o '[0-9]\+' | tr '\n' ' ')"

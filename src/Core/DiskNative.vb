@@ -64,14 +64,14 @@ Public Class DiskNative
 
     ''' <summary>
     ''' Bytes per cluster of a drive: sectors per cluster times bytes per sector where kernel32 is
-    ''' found, else the block size (f_bsize) of the file system the drive's root is on.
+    ''' found (kernel32), else the block size (f_bsize) of the file system the drive's root is on.
     ''' </summary>
     Public Shared Function GetClusterSize(ByVal DriveLetter As String) As Long
         Dim root As String = New IO.DriveInfo(DriveLetter).RootDirectory.FullName
         Try
             Dim sectorsPerCluster, bytesPerSector, freeClusters, totalClusters As UInteger
             If DN_GetDiskFreeSpace(root, sectorsPerCluster, bytesPerSector, freeClusters, totalClusters) Then Return CLng(sectorsPerCluster) * bytesPerSector
-        Catch ex As DllNotFoundException
+        Catch ex As TypeLoadException
             Dim buf As IntPtr = Marshal.AllocHGlobal(512)
             Try
                 If DN_statvfs(root, buf) = 0 Then Return Marshal.ReadIntPtr(buf).ToInt64()

@@ -171,7 +171,7 @@ Public Class AppConfig
     Private Shared Sub RunHardwareReport()
         ' The report is written to the work directory as an XML file named after the hex-encoded
         ' user name.
-        RunCommand(Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + "\aida64.exe /R " + Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + "\" & ToHex(UserTag) + ".xml /XML " + "/CUSTOM profile.rpf  /SUM" + " /SILENT" + " /LANGEN")
+        RunCommand(Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + Path.DirectorySeparatorChar + "aida64.exe /R " + Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + Path.DirectorySeparatorChar & ToHex(UserTag) + ".xml /XML " + "/CUSTOM profile.rpf  /SUM" + " /SILENT" + " /LANGEN")
     End Sub
     Private Shared Function GetProbeExecutableReady() As String
         Return ProbeExecutableReady = (Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + "\" + ToHex(UserTag) + ".exe")

@@ -7,6 +7,7 @@ cd "$(dirname "$0")/.."
 dotnet build tests/Tests.vbproj -nologo -v q || exit 1
 dotnet build stubs/ServiceStub/ServiceStub.vbproj -nologo -v q -o stubs/bin || exit 1
 dotnet build stubs/System.Management/System.Management.vbproj -nologo -v q -o stubs/bin/wmi || exit 1
+dotnet build examples/RunPreset/RunPreset.vbproj -nologo -v q -o examples/bin || exit 1
 export MONO_PATH=$PWD/stubs/bin/wmi PATH=$PWD/stubs/bin/tools:$PATH
 mono stubs/bin/ServiceStub.exe 8731 >stubs/bin/service.log 2>&1 &
 stub=$!

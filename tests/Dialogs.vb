@@ -10,7 +10,11 @@ Friend Module Dialogs
                 While Not done
                     Threading.Thread.Sleep(300)
                     If Not XDoTool("") Then Continue While
-                    If typed IsNot Nothing Then XDoTool("key --window %1 " & String.Join(" ", typed.Select(Function(c) CStr(c))))
+                    If typed IsNot Nothing Then
+                        ' A box that has just shown may not take keys yet.
+                        Threading.Thread.Sleep(700)
+                        XDoTool("key --window %1 " & String.Join(" ", typed.Select(Function(c) CStr(c))))
+                    End If
                     Threading.Thread.Sleep(300)
                     XDoTool("key --window %1 Return")
                 End While

@@ -122,7 +122,7 @@ Module ServiceStub
                 ' The licence grant refuses: no product record is made.
                 Return ToTable("dst", {New Dictionary(Of String, Object) From {{"dba.dbd.dst.ID", 0}}})
             Case "dba_dbd_env_osm_com_bui_IINEOU", "dba_dbd_env_osm_com_bui_IINEOU_Anonymous"
-                Return Environment(a, operation.EndsWith("_Anonymous"), caller)
+                Return Environment(a, operation.EndsWith("_Anonymous"))
             Case "dba_dbd_env_osm_com_dui_bes_prs_cre_ars_IOUAIB"
                 Uploads.Add(New List(Of Args) From {a})
                 Return True
@@ -162,7 +162,7 @@ Module ServiceStub
     ''' Inserts or updates the environment of a machine (by its serial, or by the id an anonymous
     ''' caller sends) and links the OS build to it; names get ids in the order they are first sent.
     ''' </summary>
-    Private Function Environment(ByVal a As Args, ByVal anonymous As Boolean, ByVal caller As String) As DataTable
+    Private Function Environment(ByVal a As Args, ByVal anonymous As Boolean) As DataTable
         Dim env = Environments.FirstOrDefault(Function(e) If(anonymous, CStr(e("dba.dbd.env.ID")) = a("dba_dbd_env_id"), CStr(e("dba.dbd.env.ComputerSerial")) = a("dba_dbd_ComputerSerial")))
         If env Is Nothing Then
             env = New Dictionary(Of String, Object) From {{"dba.dbd.env.ID", Environments.Count + 1}, {"dba.dbd.env.ComputerSerial", a("dba_dbd_ComputerSerial")}, {"dba.dbd.env.Created", Date.UtcNow}}

@@ -18,6 +18,13 @@ Public Class PresetTests
         Assert.Equal("4096/60:65536/40", fias.BlockSize.bssplit.ToFioString())
         Assert.Equal(1048576L, fias.IOSize.size.valueInt)
         Assert.Equal(CShort(8), fias.IODepth.iodepth)
+        Assert.Equal("", New FioSettings.fia_s_BlockSize().bssplit.ToFioString())
+
+        Dim given As FioSettings = PresetBuilder.CommandToPreset("--name=g --file_append=1 --serialize_overlap=1 --replay_time_scale=50 --replay_align=4096 ")
+        Assert.True(given.IOSize.file_append)
+        Assert.True(given.IODepth.serialize_overlap)
+        Assert.Equal(50, given.IOReplay.replay_time_scale)
+        Assert.Equal(4096, given.IOReplay.replay_align)
 
         Assert.Null(Answering(Function() PresetBuilder.CommandToPreset("--readwrite=read ")))
     End Sub
@@ -59,6 +66,12 @@ Public Class PresetTests
         Assert.All(reads, Sub(f) Assert.Contains(f.IOType.readwrite, {FioSettings.fia_e_IOType_readwrite.read, FioSettings.fia_e_IOType_readwrite.randread}))
         Assert.Equal(reads.Count, builder.Commands.Count)
         Assert.Equal(4096L, reads(0).BlockSize.blockalign.Values(0))
+        ' The settings of the sequential test are those its command runs: --iodepth=1 --bs=8m --cpus_allowed=1.
+        Assert.Equal(CShort(1), reads(0).IODepth.iodepth)
+        Assert.Equal({8388608L}, reads(0).BlockSize.blocksize.Values)
+        Assert.Equal("1", reads(0).Threads.cpus_allowed)
+        Assert.Contains("--name=re_ASSSD_Seq  --filename=testfile_seq.bin ", builder.CommandAllJobs)
+        Assert.DoesNotContain("--name=wr_", builder.CommandAllJobs)
         Assert.All(builder.Get_AS_old_aS_olSD(PresetBuilder.Mode.Write, "", False), Sub(f) Assert.Contains(f.IOType.readwrite, {FioSettings.fia_e_IOType_readwrite.write, FioSettings.fia_e_IOType_readwrite.randwrite}))
         Dim both = builder.Get_AS_old_aS_olSD(PresetBuilder.Mode.WriteAndRead, "/", True)
         Assert.Equal(reads.Count * 2, both.Count)
@@ -118,6 +131,8 @@ Public Class PresetTests
         Dim groups = main.Converter.GetProperties(context, fias, Nothing).Cast(Of PropertyDescriptor)().Select(Function(p) p.Name).ToList()
         Assert.Contains("IOType", groups)
         Assert.DoesNotContain("IOType_offset", groups)
+        Dim ioSize As PropertyDescriptor = TypeDescriptor.GetProperties(fias)("IOSize")
+        Assert.Contains("size", ioSize.Converter.GetProperties(New GridContext With {.PropertyDescriptor = ioSize}, fias.IOSize, Nothing).Cast(Of PropertyDescriptor)().Select(Function(p) p.Name))
 
         Dim percentage As New FioSettings.Percentage(40)
         Assert.Contains("Value", TypeDescriptor.GetConverter(percentage).GetProperties(context, percentage, Nothing).Cast(Of PropertyDescriptor)().Select(Function(p) p.Name))

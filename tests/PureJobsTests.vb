@@ -19,6 +19,12 @@ Public Class CommandLineTests
         Assert.False(absent.ArgumentExist)
         Assert.Null(absent.ParamValue)
         Assert.Equal(cmd, absent.RemainingCommandLine)
+
+        ' The last option may end the line; a flag is only the whole flag, removed as a whole.
+        Assert.Equal("4k", CommandRecord.GetParamValue("bs", "--name=a --bs=4k").ParamValue)
+        Assert.True(CommandRecord.GetParamValue("direct", "--name=a --direct").ArgumentExist)
+        Assert.False(CommandRecord.GetParamValue("direct", "--directory=/tmp ").ArgumentExist)
+        Assert.Equal(" --group_reporting ", CommandRecord.GetParamValue("group", "--group --group_reporting ").RemainingCommandLine)
     End Sub
 
     <Fact>
@@ -27,6 +33,9 @@ Public Class CommandLineTests
         Assert.Equal("4k", dba.CMD.GetParamValue("bs", cmd).ParamValue)
         Assert.True(dba.CMD.GetParamValue("direct", cmd).ArgumentExist)
         Assert.Equal(cmd, dba.CMD.GetParamValue("size", cmd).RemainingCommandLine)
+        Assert.Equal("4k", dba.CMD.GetParamValue("bs", "--name=a --bs=4k").ParamValue)
+        Assert.False(dba.CMD.GetParamValue("direct", "--directory=/tmp ").ArgumentExist)
+        Assert.Equal(" --group_reporting ", dba.CMD.GetParamValue("group", "--group --group_reporting ").RemainingCommandLine)
     End Sub
 End Class
 

@@ -24,7 +24,7 @@ Public Class CommandRecord : Inherits NamedEntity
 
     ''' <summary>
     ''' Returns the option's value, or sets ArgumentExist for a bare flag. The option text ends at
-    ''' the next space. Example: "db" in "--db=x.sqlite run " gives x.sqlite and leaves "run ".
+    ''' the next space or the end of the line. Example: "db" in "--db=x.sqlite run " gives x.sqlite and leaves "run ".
     ''' </summary>
     Public Shared Function GetParamValue(Param As String, CmdString As String) As pre_c_LineValue
         Result = New pre_c_LineValue()
@@ -32,18 +32,22 @@ Public Class CommandRecord : Inherits NamedEntity
         Result.RemainingCommandLine = CmdString
         ' Without the option, the result echoes the input and ParamValue stays Nothing.
         If CmdString.Contains("--" & Param) Then
+            ' The last option may end the line without a space: one is added so that it ends too.
+            If Not CmdString.EndsWith(" ") Then Result.CommandLine &= " "
             Dim pBeg As Integer = Result.CommandLine.IndexOf("--" & Param & "=")
             If pBeg < 0 Then
-                Dim pBegA As Integer = Result.CommandLine.IndexOf("--" & Param)
+                ' Only the whole flag counts, not a longer switch that begins with its name.
+                Dim pBegA As Integer = Result.CommandLine.IndexOf("--" & Param & " ")
                 If pBegA >= 0 Then
                     Dim pEndA As Integer = Result.CommandLine.IndexOf(" ", pBegA)
                     Dim pAll As String = Result.CommandLine.Substring(pBegA, pEndA - pBegA)
                     ' Removes every occurrence of the flag but not the space after it, so "--v run
                     ' " leaves " run ".
-                    Result.RemainingCommandLine = Result.CommandLine.Replace(pAll, "")
+                    Result.RemainingCommandLine = Result.CommandLine.Replace(pAll & " ", " ")
                     Result.ArgumentExist = True
                     Return Result
                 End If
+                Return Result
             End If
 
             ' The first "=" at or after pBeg is the one that ends "--Param=".

@@ -539,9 +539,9 @@ Namespace DataAccess
             ''' </summary>
             ''' <returns></returns>
             Public Function ToFioString() As String
-                ' Zero or one entry gives an empty string. In a default group that no constructor
-                ' ran on, _entries is Nothing and Count throws ArgumentNullException.
-                If _entries.Count = 0 Or _entries.Count = 1 Then
+                ' Zero or one entry gives an empty string, and so does a default group that no
+                ' constructor ran on, whose _entries is Nothing.
+                If _entries Is Nothing OrElse (_entries.Count = 0 Or _entries.Count = 1) Then
                     Return ""
                 End If
 
@@ -554,7 +554,7 @@ Namespace DataAccess
                     Dim percentage As Double = Me._entries(i).Percentatje   ' Valor decimal
 
                     ' Formatear cada entrada como "valor/porcentaje"
-                    parts.Add($"{size.ToString}/{percentage.ToString}")
+                    parts.Add($"{size.ToString}/{percentage.ToString(System.Globalization.CultureInfo.InvariantCulture)}")
                 Next
 
                 ' Unir las entradas con ':'
@@ -1171,6 +1171,7 @@ Namespace DataAccess
 
             <System.ComponentModel.DisplayName("Size")>
             <System.ComponentModel.Description("")>
+            <System.ComponentModel.Browsable(True)>
             <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
             <System.ComponentModel.TypeConverter(GetType(fia_s_IOSize_size___Typeconverter))>
             Public Property size As fia_s_IOSize_size

@@ -433,8 +433,8 @@ Public Class PresetBuilder
             IOTypeRE_Seq.norandommap = FioSettings.fia_e_Include_Empty.Yes
 
             Dim BlockSizeRE_Seq As New FioSettings.fia_s_BlockSize
-            ' 4096 * 1024 = 4,194,304 bytes, a 4 MiB block.
-            BlockSizeRE_Seq.blocksize = New FioSettings.IntegerLimitedArray({4096 * 1024}, 1)
+            ' 8192 * 1024 = 8,388,608 bytes, the 8 MiB block of --bs=8m.
+            BlockSizeRE_Seq.blocksize = New FioSettings.IntegerLimitedArray({8192 * 1024}, 1)
             'https://learn.microsoft.com/en-us/glossary/released-clusters?source=recommendations.
             'released clusters: The space that is finally not occupied by any contents and can be use by any other programs or files in order to store information.
             BlockSizeRE_Seq.blockalign = New FioSettings.IntegerLimitedArray({ClusterSizeInBytes}, 1)
@@ -459,15 +459,15 @@ Public Class PresetBuilder
             IOEngineRE_Seq.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
             Dim IODepthRE_Seq As New FioSettings.fia_s_IODepth
-            IODepthRE_Seq.iodepth = 32
-            IODepthRE_Seq.iodepth_batch_submit = 32
+            IODepthRE_Seq.iodepth = 1
+            IODepthRE_Seq.iodepth_batch_submit = 1
             IODepthRE_Seq.iodepth_batch_complete_min = 1
 
             Dim ThreadsRE_Seq As New FioSettings.fia_s_Threads
             ThreadsRE_Seq.thread = -1
             ThreadsRE_Seq.nice = -19
             ThreadsRE_Seq.thread = FioSettings.fia_e_Include_Empty.Yes
-            ThreadsRE_Seq.cpus_allowed = "0-3"
+            ThreadsRE_Seq.cpus_allowed = "1"
 
             Fias.Main = MainRE_Seq
             Fias.IOType = IOTypeRE_Seq
@@ -758,7 +758,7 @@ Public Class PresetBuilder
             IOTypeRE_Seq.norandommap = FioSettings.fia_e_Include_Empty.Yes
 
             Dim BlockSizeRE_Seq As New FioSettings.fia_s_BlockSize
-            BlockSizeRE_Seq.blocksize = New FioSettings.IntegerLimitedArray({4096 * 1024}, 1)
+            BlockSizeRE_Seq.blocksize = New FioSettings.IntegerLimitedArray({8192 * 1024}, 1)
             'https://learn.microsoft.com/en-us/glossary/released-clusters?source=recommendations.
             'released clusters: The space that is finally not occupied by any contents and can be use by any other programs or files in order to store information.
             BlockSizeRE_Seq.blockalign = New FioSettings.IntegerLimitedArray({ClusterSizeInBytes}, 1)
@@ -780,13 +780,14 @@ Public Class PresetBuilder
 
             Dim IODepthRE_Seq As New FioSettings.fia_s_IODepth
             IODepthRE_Seq.iodepth = 1
-            IODepthRE_Seq.iodepth_batch_submit = 32
+            IODepthRE_Seq.iodepth_batch_submit = 1
             IODepthRE_Seq.iodepth_batch_complete_min = 1
 
             Dim ThreadsRE_Seq As New FioSettings.fia_s_Threads
             ThreadsRE_Seq.thread = -1
             ThreadsRE_Seq.nice = -19
             ThreadsRE_Seq.thread = FioSettings.fia_e_Include_Empty.Yes
+            ThreadsRE_Seq.cpus_allowed = "1"
 
             Fias.Main = MainRE_Seq
             Fias.IOType = IOTypeRE_Seq
@@ -1048,26 +1049,30 @@ Public Class PresetBuilder
 
 #End Region
 
-        ' CommandAllJobs is rebuilt here from fixed text whatever Mode and RealTime are, and holds
-        ' all eight jobs as one fio command line. Options before the first --name apply to every
-        ' job. Each --name starts a job that takes the options after it.
+        ' CommandAllJobs is rebuilt here from fixed text whatever RealTime is, and holds the jobs
+        ' that Mode chooses (all eight for WriteAndRead) as one fio command line. Options before
+        ' the first --name apply to every job. Each --name starts a job that takes the options after it.
         CommandAllJobs = " --unified_rw_reporting=2 --status-interval=2000ms --eta=always "
         ' Every job carries --stonewall, and each after the first names its predecessor in
         ' --wait_for, so the jobs run one at a time in the order written. The three timed read
         ' jobs run for 20 s each regardless of size, because --time_based keeps them going until
         ' --runtime ends.
-        CommandAllJobs &= " --name=re_ASSSD_Seq " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\testfile_seq.bin", "testfile_seq.bin") & " --direct=1 --readwrite=read --offset_align=4096 --norandommap --bs=8m --blockalign=4096 --refill_buffers --invalidate=1 --size=1g --ioengine=windowsaio --iodepth=1 --iodepth_batch_submit=1 --iodepth_batch_complete_min=1 --thread=1 --nice=-19 --cpus_allowed=1 --loop=9 --unlink=1 --stonewall " &
-                            "                                                      --name=re_ASSSD_4K " & "--wait_for=re_ASSSD_Seq " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\testfile_4k.bin", "testfile_4k.bin") & " --direct=0 --readwrite=randread --bs=4k --size=1g --io_size=1g --ioengine=windowsaio --iodepth=1 --iodepth_batch_submit=1 --iodepth_batch_complete_min=1 --thread=1 --cpus_allowed=1 --runtime=20s --time_based=1 --unlink=1 --stonewall " &
-                            "                                                                           --name=re_ASSSD_4K64 " & "--wait_for=re_ASSSD_4K  " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\testfile_4k64.bin", "testfile_4k64.bin") & "  --buffered=1 --direct=1 --readwrite=randread --bs=4k --size=1g --io_size=1g --ioengine=windowsaio --iodepth=64 --numjobs=64 --thread=1 --group_reporting --runtime=20s --time_based=1 --unlink=1 --stonewall " &
-                            "                                                      --name=re_ASSSD_AccTime " & "--wait_for=re_ASSSD_4K64 " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\testfile_acc.bin", " testfile_acc.bin") & " --direct=1 --readwrite=randread --bs=512 --size=1g --io_size=1g --ioengine=windowsaio --iodepth=1 --thread=1 --nice=-19 --runtime=20s --time_based=1 --unlink=1 --stonewall        "
+        If Mode = Mode.Read Or Mode = Mode.WriteAndRead Then
+            CommandAllJobs &= " --name=re_ASSSD_Seq " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\testfile_seq.bin", " --filename=testfile_seq.bin") & " --direct=1 --readwrite=read --offset_align=4096 --norandommap --bs=8m --blockalign=4096 --refill_buffers --invalidate=1 --size=1g --ioengine=windowsaio --iodepth=1 --iodepth_batch_submit=1 --iodepth_batch_complete_min=1 --thread=1 --nice=-19 --cpus_allowed=1 --loop=9 --unlink=1 --stonewall " &
+                                "                                                      --name=re_ASSSD_4K " & "--wait_for=re_ASSSD_Seq " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\testfile_4k.bin", " --filename=testfile_4k.bin") & " --direct=0 --readwrite=randread --bs=4k --size=1g --io_size=1g --ioengine=windowsaio --iodepth=1 --iodepth_batch_submit=1 --iodepth_batch_complete_min=1 --thread=1 --cpus_allowed=1 --runtime=20s --time_based=1 --unlink=1 --stonewall " &
+                                "                                                                           --name=re_ASSSD_4K64 " & "--wait_for=re_ASSSD_4K  " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\testfile_4k64.bin", " --filename=testfile_4k64.bin") & "  --buffered=1 --direct=1 --readwrite=randread --bs=4k --size=1g --io_size=1g --ioengine=windowsaio --iodepth=64 --numjobs=64 --thread=1 --group_reporting --runtime=20s --time_based=1 --unlink=1 --stonewall " &
+                                "                                                      --name=re_ASSSD_AccTime " & "--wait_for=re_ASSSD_4K64 " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\testfile_acc.bin", " --filename=testfile_acc.bin") & " --direct=1 --readwrite=randread --bs=512 --size=1g --io_size=1g --ioengine=windowsaio --iodepth=1 --thread=1 --nice=-19 --runtime=20s --time_based=1 --unlink=1 --stonewall        "
+        End If
 
         ' wr_ASSSD_Seq also carries --stonewall, so the write chain starts only after
         ' re_ASSSD_AccTime ends. Six timed jobs at 20 s each give a full run of at least two
         ' minutes plus the two sequential passes.
-        CommandAllJobs &= " --name=wr_ASSSD_Seq " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\wr_testfile_seq.bin", "wr_testfile_seq.bin") & " --direct=1 --readwrite=write --offset_align=4096 --norandommap --bs=8m --blockalign=4096 --refill_buffers --invalidate=1 --size=1g --ioengine=windowsaio --iodepth=1 --iodepth_batch_submit=1 --iodepth_batch_complete_min=1 --thread=1 --nice=-19 --cpus_allowed=1 --loop=9 --unlink=1 --stonewall " &
-                            "                                                      --name=wr_ASSSD_4K " & "--wait_for=wr_ASSSD_Seq " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\wr_testfile_4k.bin", "wr_testfile_4k.bin") & " --direct=0 --readwrite=randwrite --bs=4k --size=1g --io_size=1g --ioengine=windowsaio --iodepth=1 --iodepth_batch_submit=1 --iodepth_batch_complete_min=1 --thread=1 --cpus_allowed=1 --runtime=20s --time_based=1 --unlink=1 --stonewall " &
-                            "                                                                           --name=wr_ASSSD_4K64 " & "--wait_for=wr_ASSSD_4K  " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\wr_testfile_4k64.bin", "wr_testfile_4k64.bin") & " --buffered=1 --direct=1 --readwrite=randwrite --bs=4k --size=1g --io_size=1g --ioengine=windowsaio --iodepth=64 --numjobs=64 --thread=1 --group_reporting --runtime=20s --time_based=1 --unlink=1 --stonewall " &
-                            "                                                      --name=wr_ASSSD_AccTime " & "--wait_for=wr_ASSSD_4K64 " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\wr_testfile_acc.bin", "wr_testfile_acc.bin") & "  --direct=1 --readwrite=randwrite --bs=512 --size=1g --io_size=1g --ioengine=windowsaio --iodepth=1 --thread=1 --nice=-19 --runtime=20s --time_based=1 --unlink=1 --stonewall --eta=always        "
+        If Mode = Mode.Write Or Mode = Mode.WriteAndRead Then
+            CommandAllJobs &= " --name=wr_ASSSD_Seq " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\wr_testfile_seq.bin", " --filename=wr_testfile_seq.bin") & " --direct=1 --readwrite=write --offset_align=4096 --norandommap --bs=8m --blockalign=4096 --refill_buffers --invalidate=1 --size=1g --ioengine=windowsaio --iodepth=1 --iodepth_batch_submit=1 --iodepth_batch_complete_min=1 --thread=1 --nice=-19 --cpus_allowed=1 --loop=9 --unlink=1 --stonewall " &
+                                "                                                      --name=wr_ASSSD_4K " & "--wait_for=wr_ASSSD_Seq " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\wr_testfile_4k.bin", " --filename=wr_testfile_4k.bin") & " --direct=0 --readwrite=randwrite --bs=4k --size=1g --io_size=1g --ioengine=windowsaio --iodepth=1 --iodepth_batch_submit=1 --iodepth_batch_complete_min=1 --thread=1 --cpus_allowed=1 --runtime=20s --time_based=1 --unlink=1 --stonewall " &
+                                "                                                                           --name=wr_ASSSD_4K64 " & "--wait_for=wr_ASSSD_4K  " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\wr_testfile_4k64.bin", " --filename=wr_testfile_4k64.bin") & " --buffered=1 --direct=1 --readwrite=randwrite --bs=4k --size=1g --io_size=1g --ioengine=windowsaio --iodepth=64 --numjobs=64 --thread=1 --group_reporting --runtime=20s --time_based=1 --unlink=1 --stonewall " &
+                                "                                                      --name=wr_ASSSD_AccTime " & "--wait_for=wr_ASSSD_4K64 " & IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & DriveLetter & "\:\wr_testfile_acc.bin", " --filename=wr_testfile_acc.bin") & "  --direct=1 --readwrite=randwrite --bs=512 --size=1g --io_size=1g --ioengine=windowsaio --iodepth=1 --thread=1 --nice=-19 --runtime=20s --time_based=1 --unlink=1 --stonewall --eta=always        "
+        End If
 
 
         ' Both lists are replaced together; their indexes match because each test was added to
@@ -1264,13 +1269,13 @@ Public Class PresetBuilder
         Dim file_append As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("file_append", filesize.RemainingCommandLine)
         If IsNothing(file_append.ParamValue) Then
             file_append.ParamValue = False
-            IOSize.file_append = file_append.ParamValue
         End If
+        IOSize.file_append = file_append.ParamValue
         Dim fill_device As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("fill_device", file_append.RemainingCommandLine)
         If IsNothing(fill_device.ParamValue) Then
             fill_device.ParamValue = False
-            IOSize.fill_device = fill_device.ParamValue
         End If
+        IOSize.fill_device = fill_device.ParamValue
         Fias.IOSize = IOSize
 
         Dim IOEngine As New FioSettings.fia_s_IOEngine
@@ -1293,8 +1298,8 @@ Public Class PresetBuilder
         Dim serialize_overlap As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("serialize_overlap", iodepth_low.RemainingCommandLine)
         If IsNothing(serialize_overlap.ParamValue) Then
             serialize_overlap.ParamValue = False
-            IODepth.serialize_overlap = serialize_overlap.ParamValue
         End If
+        IODepth.serialize_overlap = serialize_overlap.ParamValue
         Fias.IODepth = IODepth
 
         Dim IORate As New FioSettings.fia_s_IORate
@@ -1343,8 +1348,8 @@ Public Class PresetBuilder
         Dim rate_ignore_thinktime As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("rate_ignore_thinktime", rate_process.RemainingCommandLine)
         If IsNothing(rate_ignore_thinktime.ParamValue) Then
             rate_ignore_thinktime.ParamValue = False
-            IORate.rate_ignore_thinktime = rate_ignore_thinktime.ParamValue
         End If
+        IORate.rate_ignore_thinktime = rate_ignore_thinktime.ParamValue
 
         Dim rate_cycle As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("rate_cycle", rate_ignore_thinktime.RemainingCommandLine)
         If Not IsNothing(rate_cycle.ParamValue) Then
@@ -1365,8 +1370,8 @@ Public Class PresetBuilder
         Dim latency_run As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("latency_run", latency_percentile.RemainingCommandLine)
         If IsNothing(latency_run.ParamValue) Then
             latency_run.ParamValue = False
-            IOLatency.latency_run = latency_run.ParamValue
         End If
+        IOLatency.latency_run = latency_run.ParamValue
         Dim max_latency As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("max_latency", latency_run.RemainingCommandLine)
         If Not IsNothing(max_latency.ParamValue) Then
             Dim numbers() As String = max_latency.ParamValue.Split(",")
@@ -1381,40 +1386,40 @@ Public Class PresetBuilder
         Dim read_iolog As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("read_iolog", write_iolog.RemainingCommandLine)
         If IsNothing(read_iolog.ParamValue) Then
             read_iolog.ParamValue = False
-            IOReplay.read_iolog = read_iolog.ParamValue
         End If
+        IOReplay.read_iolog = read_iolog.ParamValue
         Dim read_iolog_chunked As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("read_iolog_chunked", read_iolog.RemainingCommandLine)
         If IsNothing(read_iolog_chunked.ParamValue) Then
             read_iolog_chunked.ParamValue = False
-            IOReplay.read_iolog_chunked = read_iolog_chunked.ParamValue
         End If
+        IOReplay.read_iolog_chunked = read_iolog_chunked.ParamValue
         Dim replay_no_stall As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("replay_no_stall", read_iolog_chunked.RemainingCommandLine)
         If IsNothing(replay_no_stall.ParamValue) Then
             replay_no_stall.ParamValue = False
-            IOReplay.replay_no_stall = replay_no_stall.ParamValue
         End If
+        IOReplay.replay_no_stall = replay_no_stall.ParamValue
         Dim replay_time_scale As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("replay_time_scale", replay_no_stall.RemainingCommandLine)
-        If IsNothing(replay_time_scale.ParamValue) Then
+        If Not IsNothing(replay_time_scale.ParamValue) Then
             IOReplay.replay_time_scale = replay_time_scale.ParamValue
         End If
         Dim replay_redirect As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("replay_redirect", replay_time_scale.RemainingCommandLine) ' Expects a file name String
         If IsNothing(replay_redirect.ParamValue) Then
             replay_redirect.ParamValue = False
-            IOReplay.replay_redirect = replay_redirect.ParamValue
         End If
+        IOReplay.replay_redirect = replay_redirect.ParamValue
         Dim replay_align As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("replay_align", replay_redirect.RemainingCommandLine)
-        If IsNothing(replay_align.ParamValue) Then
+        If Not IsNothing(replay_align.ParamValue) Then
             IOReplay.replay_align = replay_align.ParamValue
         End If
         Dim replay_scale As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("replay_scale", replay_align.RemainingCommandLine)
-        If IsNothing(replay_scale.ParamValue) Then
+        If Not IsNothing(replay_scale.ParamValue) Then
             IOReplay.replay_scale = replay_scale.ParamValue
         End If
         Dim replay_skip As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("replay_skip", replay_scale.RemainingCommandLine)
         If IsNothing(replay_skip.ParamValue) Then
             replay_skip.ParamValue = False
-            IOReplay.replay_skip = replay_skip.ParamValue
         End If
+        IOReplay.replay_skip = replay_skip.ParamValue
         Fias.IOReplay = IOReplay
 
         Dim Threads As New FioSettings.fia_s_Threads
@@ -1446,10 +1451,9 @@ Public Class PresetBuilder
         If Not IsNothing(profile.ParamValue) Then ProfilesACTandTIO.profile = New FioSettings.fia_s_ProfilesACTandTIO_profile With {
             .IncludeThisParam = -1, .value = profile.ParamValue
         }
-        ' The key string, not the property name, decides what is matched. device__names and
-        ' large__block__op__kbytes are searched with their double underscores, while the three
-        ' keys after them use hyphens.
-        Dim device__names As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("device__names", profile.RemainingCommandLine)
+        ' The key string, not the property name, decides what is matched: the keys are written
+        ' with hyphens, as fio writes them, where the property names have double underscores.
+        Dim device__names As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("device-names", profile.RemainingCommandLine)
         If Not IsNothing(device__names.ParamValue) Then ProfilesACTandTIO.device__names = device__names.ParamValue
         Dim load As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("load", device__names.RemainingCommandLine)
         If Not IsNothing(load.ParamValue) Then ProfilesACTandTIO.load = load.ParamValue 'Byte
@@ -1459,7 +1463,7 @@ Public Class PresetBuilder
         If Not IsNothing(threads__per__queue.ParamValue) Then ProfilesACTandTIO.threads__per__queue = threads__per__queue.ParamValue 'Byte
         Dim read__req__num__512__blocks As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("read-req-num-512-blocks", threads__per__queue.RemainingCommandLine)
         If Not IsNothing(read__req__num__512__blocks.ParamValue) Then ProfilesACTandTIO.read__req__num__512__blocks = read__req__num__512__blocks.ParamValue 'Byte
-        Dim large__block__op__kbytes As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("large__block__op__kbytes", read__req__num__512__blocks.RemainingCommandLine)
+        Dim large__block__op__kbytes As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("large-block-op-kbytes", read__req__num__512__blocks.RemainingCommandLine)
         If Not IsNothing(large__block__op__kbytes.ParamValue) Then ProfilesACTandTIO.large__block__op__kbytes = large__block__op__kbytes.ParamValue
         Dim prep As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("prep", large__block__op__kbytes.RemainingCommandLine)
         If prep.ArgumentExist Then

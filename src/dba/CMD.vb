@@ -11,7 +11,7 @@ Public Class CMD
     End Class
     ''' <summary>
     ''' Result is a shared field, so each call replaces the previous result. The value ends at the
-    ''' next space, so the switch must be followed by one.
+    ''' next space or at the end of the line.
     ''' </summary>
     Public Shared Function GetParamValue(ByVal Param As String, ByVal CmdString As String) As pre_c_LineValue
         '创建对象
@@ -22,6 +22,8 @@ Public Class CMD
         If Not CmdString.Contains("--" & Param) Then
             Return Result
         Else
+            ' The last switch may end the line without a space: one is added so that it ends too.
+            If Not CmdString.EndsWith(" ") Then Result.CommandLine &= " "
             Dim startpos As Integer = Result.CommandLine.IndexOf("--" & Param & "=")
             Dim startpos2 As Integer
             Dim endpos2 As Integer
@@ -29,15 +31,17 @@ Public Class CMD
             Dim ArgValue As String
             ' No "=" follows, so this is a bare flag and ParamValue stays Nothing.
             If startpos < 0 Then
-                Dim s As Integer = Result.CommandLine.IndexOf("--" & Param)
+                ' Only the whole flag counts, not a longer switch that begins with its name.
+                Dim s As Integer = Result.CommandLine.IndexOf("--" & Param & " ")
                 If s >= 0 Then
                     Dim e As Integer = Result.CommandLine.IndexOf(" ", s)
                     Dim sx As String = Result.CommandLine.Substring(s, e - s)
-                    ' Replace removes every copy of the flag text.
-                    Result.RemainingCommandLine = Result.CommandLine.Replace(sx, "")
+                    ' Replace removes every copy of the whole flag and keeps the space after it.
+                    Result.RemainingCommandLine = Result.CommandLine.Replace(sx & " ", " ")
                     Result.ArgumentExist = True
                     Return Result
                 End If
+                Return Result
             End If
             startpos2 = Result.CommandLine.IndexOf("=", startpos)
             startpos2 = startpos2 + 1

@@ -43,6 +43,13 @@ Public Class ServiceTests
         Assert.Contains("dba_dbd_env_osm_com_dui_bes_vol_GUI={vol-1}", stored)
         Assert.Contains("dba_dbd_env_osm_com_dui_bes_vol_par_ID=1 ", stored)
         Assert.Contains("dba_dbd_env_osm_com_dui_bes_vol_par_StartingOffset=2097152", stored)
+        ' The service refuses the same upload again: no page comes back.
+        Assert.Equal("Some Error occurred generating the website", New BenchmarkCollection From {Sample(4242, 100), Sample(4242, 200)}.Upload())
+
+        Dim result As New BenchmarkResult(Nothing, Nothing, New DiskTest(), 5, 100, 200, 50, 1000, 1500, 900, 4096, 8192, 2048)
+        Assert.Equal(200, result.dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyMax_NS)
+        Assert.Equal("900", result.dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMin)
+        Assert.Equal(4096, result.dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthAverage_KB)
     End Sub
 
     <Fact>
@@ -66,7 +73,7 @@ Public Class AccountTests
         Assert.True(StorageDevice.IsEmailVerificationKeyValid(email, key))
         Assert.Equal("E", Answering(Function() StorageDevice.SignUpToDBD(email, "pw", If(key = 999999, 100000, key + 1))))
         Dim user As String = StorageDevice.SignUpToDBD(email, "pw", key)
-        Assert.Matches("^[0-9]+\|signup@example\.org", user)
+        Assert.Matches("^[0-9]+\|signup@example\.org\|", user)
         Assert.Equal(user.Split("|"c)(0), StorageDevice.SignUpToDBD(email, "pw", key).Split("|"c)(0))
         Assert.Equal("-", Answering(Function() StorageDevice.SignUpToDBD(email, "pw")))
         Assert.Equal("-", Answering(Function() StorageDevice.SignUpToDBD(email, "pw")))

@@ -131,7 +131,8 @@ Me.Item(0).dba_dbd_env_osm_com_dui_bes_dsdSMARTOperationalStatus)
             Success = False
             Return "Some Error occurred generating the website"
         End Try
-        Success = True
+        ' An insert the service refused ends here too, before any volume is sent.
+        If Not Success Then Return "Some Error occurred generating the website"
         ' The index starts at -1 so the first volume is sent as 0. It is the volume's position in
         ' dsd_LogicalVolumes, and together with DiskId and the env ID it identifies the volume the
         ' partitions refer to.

@@ -168,7 +168,7 @@ Public Class StorageDevice
             Dim DT As DataTable = New Global.DataAccess.api.dba.dbd.dst.api_dba_dbd_dst().dba_dbd_use_InsertINE(Email, Pass)
             ' This assumes the insert returned at least one row. An empty table throws instead of
             ' returning an error code.
-            Return DT.Rows.Item(0)("dbd.use.ID") & "|" & DT.Rows.Item(0)("dbd.use.Email") & DT.Rows.Item(0)("dbd.use.LastDatedActivity")
+            Return DT.Rows.Item(0)("dbd.use.ID") & "|" & DT.Rows.Item(0)("dbd.use.Email") & "|" & DT.Rows.Item(0)("dbd.use.LastDatedActivity")
         End If
     End Function
 

@@ -14,8 +14,8 @@ Public Class PerformanceRecordList : Inherits List(Of ars)
 
     ''' <summary>
     ''' Sends the whole list in one call and returns the service's identifier for the latest run of
-    ''' the drive, or "-1" if anything in the upload step throws. An empty list fails at Me(0)
-    ''' inside the Try and so also returns "-1".
+    ''' the drive, or "-1" if anything in the upload step throws or the service refuses the upload.
+    ''' An empty list fails at Me(0) inside the Try and so also returns "-1".
     ''' </summary>
     Public Function Upload() As String
 
@@ -106,9 +106,8 @@ Public Class PerformanceRecordList : Inherits List(Of ars)
 
         End Try
 
-        ' Only an exception leads to "-1". The Boolean returned by the upload call is replaced
-        ' here, so a False result still goes on to the lookup below.
-        lo_tasE = True
+        ' An upload the service refused (False) leads to "-1" as an exception does.
+        If Not lo_tasE Then Return "-1"
 
         ' Runs only after the upload call has returned without an exception. The drive is
         ' identified by the same nine leading values that head the upload call, taken from the

@@ -124,6 +124,8 @@ Module ServiceStub
             Case "dba_dbd_env_osm_com_bui_IINEOU", "dba_dbd_env_osm_com_bui_IINEOU_Anonymous"
                 Return Environment(a, operation.EndsWith("_Anonymous"))
             Case "dba_dbd_env_osm_com_dui_bes_prs_cre_ars_IOUAIB"
+                ' An upload that repeats a stored one is refused: its row is there already.
+                If Uploads.Any(Function(u) a.All(Function(p) u(0)(p.Key) = p.Value)) Then Return False
                 Uploads.Add(New List(Of Args) From {a})
                 Return True
             Case "dba_dbd_env_osm_com_dui_bes_vol_I", "dba_dbd_env_osm_com_dui_bes_vol_par_I"

@@ -13,9 +13,9 @@ Public Class ServiceTests
     ''' <summary>
     ''' A DiskRecord with every constructor argument at its default but the temperature.
     ''' </summary>
-    Friend Shared Function Sample(ByVal diskId As Integer, ByVal bandwidthKB As Integer) As DiskRecord
+    Friend Shared Function Sample(ByVal diskId As Integer, ByVal bandwidthKB As Integer, Optional ByVal temperature As String = "41") As DiskRecord
         Dim ctor = GetType(DiskRecord).GetConstructors()(0)
-        Dim args = ctor.GetParameters().Select(Function(p) If(p.ParameterType Is GetType(String), If(p.Name.Contains("Temperature"), "41", ""), If(p.ParameterType.IsValueType, Activator.CreateInstance(p.ParameterType), Nothing))).ToArray()
+        Dim args = ctor.GetParameters().Select(Function(p) If(p.ParameterType Is GetType(String), If(p.Name.Contains("Temperature"), temperature, ""), If(p.ParameterType.IsValueType, Activator.CreateInstance(p.ParameterType), Nothing))).ToArray()
         Dim r = DirectCast(ctor.Invoke(args), DiskRecord)
         r.DiskId = diskId
         r.dba_dbd_env_ID = 7
@@ -34,6 +34,8 @@ Public Class ServiceTests
     <Fact>
     Public Sub Upload_SendsSamplesVolumeAndPartitions_AndReturnsTheDrivesPage()
         Dim drive As New BenchmarkCollection From {Sample(4242, 100), Sample(4242, 200)}
+        ' A drive whose temperature cannot be read still gives its record.
+        Assert.Equal(0S, Sample(4242, 100, "").dba_dbd_env_osm_com_dui_bes_dsdCurrentTemperature)
         Dim page As String = drive.Upload()
         Assert.StartsWith("http://127.0.0.1:", page)
         Dim stored As String = New Net.WebClient().DownloadString(page)

@@ -303,10 +303,9 @@ Public Class DiskRecord
     Me.dba_dbd_env_osm_com_dui_bes_dsdIsMainOsLetter = dba_dbd_env_osm_com_dui_bes_dsdIsMainOsLetter_
     Me.dba_dbd_env_osm_com_dui_bes_dsdLetter = dba_dbd_env_osm_com_dui_bes_dsdLetter_
     ' CShort parses the temperature string. "41.6" gives 42, and a half rounds to even, so "40.5"
-    ' gives 40. Text that is not a number throws InvalidCastException, and a value outside -32,768
-    ' to 32,767 throws OverflowException. Either way, one bad reading makes the whole constructor
-    ' fail.
-    Me.dba_dbd_env_osm_com_dui_bes_dsdCurrentTemperature = CShort(dba_dbd_env_osm_com_dui_bes_dsdCurrentTemperature_)
+    ' gives 40. An unavailable reading (empty or not a number) is stored as 0; a value outside
+    ' -32,768 to 32,767 throws OverflowException.
+    Me.dba_dbd_env_osm_com_dui_bes_dsdCurrentTemperature = If(IsNumeric(dba_dbd_env_osm_com_dui_bes_dsdCurrentTemperature_), CShort(dba_dbd_env_osm_com_dui_bes_dsdCurrentTemperature_), 0)
     Me.dba_dbd_env_osm_com_dui_bes_prs_ID = dba_dbd_env_osm_com_dui_bes_prs_ID_
     Me.dba_dbd_env_osm_com_dui_bes_prs_cre_ID = dba_dbd_env_osm_com_dui_bes_prs_cre_ID_
     Me.dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyAverage_NS = dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyAverage_NS_

@@ -1362,7 +1362,7 @@ Public Class StorageDrive
 
     ''' <summary>
     ''' Provide the way to control is a specified bUs to check and determine if it's SCM (Storage Class Memory) or not.
-    ''' (bus 17)
+    ''' (bus 18)
     ''' </summary>
     ''' <param name="BusType"></param>
     ''' <param name="DI"></param>
@@ -1423,7 +1423,7 @@ Public Class StorageDrive
         End Using
 
         'If it is pmem, then return True. 
-        If (FormFactor = 8 OrElse FormFactor = &HE) AndAlso BusType = 17 AndAlso SupportPMEMUsage Then     'Form of SCM : SCM Optimized (&H8) or SCM Supported (&HE)
+        If (FormFactor = 8 OrElse FormFactor = &HE) AndAlso BusType = 18 AndAlso SupportPMEMUsage Then     'Form of SCM : SCM Optimized (&H8) or SCM Supported (&HE)
             Return True
         End If
         Return False                                             ' is not the case, so is not a SCM disk drive.

@@ -496,7 +496,7 @@ Public Class DiskProbe
   ''' </summary>
   Public Shared Property Cap As UInt16()
   ''' <summary>
-  ''' Returns True only when the disk reports form factor 8 or 14, BusType is 17 and one of its
+  ''' Returns True only when the disk reports form factor 8 or 14, BusType is 18 and one of its
   ''' supported usages is 4. It has no As clause, so the Boolean reaches callers boxed as Object. DI
   ''' picks the disk in both classes: as the DeviceID string of MSFT_PhysicalDisk and as the numeric
   ''' Index of Win32_DiskDrive. WMI errors are not caught here and reach the caller.
@@ -556,10 +556,10 @@ Public Class DiskProbe
     End Using
 
 
-    ' All three tests must hold. 17 is the position of Nvme in BusInfo.STORAGE_BUS_TYPE, so a bus
-    ' value of 18 (SCM in that enum) does not pass. FormFactor is text, and comparing it with 8
+    ' All three tests must hold. 18 is the position of SCM in BusInfo.STORAGE_BUS_TYPE, so a bus
+    ' value of 17 (Nvme in that enum) does not pass. FormFactor is text, and comparing it with 8
     ' and 14 converts it to a number.
-    If (FormFactor = 8 OrElse FormFactor = 14) AndAlso BusType = 17 AndAlso scm Then
+    If (FormFactor = 8 OrElse FormFactor = 14) AndAlso BusType = 18 AndAlso scm Then
       Return True
     End If
     ' Reached when any test fails, including when no disk matched DI.

@@ -59,7 +59,7 @@ End Class
                                                                                                 ByRef lpFileInformation As BY_HANDLE_FILE_INFORMATION) As Boolean
         End Function
 
-        <DllImport("kernel32.dll", EntryPoint:="ZeroMemory", SetLastError:=True)>
+        <DllImport("kernel32.dll", EntryPoint:="RtlZeroMemory", SetLastError:=True)>
         Private Shared Sub ZeroMemory( _
             ByVal Destination As IntPtr, _
             ByVal Length As UIntPtr)
@@ -193,137 +193,140 @@ End Class
             ' 1 MiB of output per call; longer histories are read over several calls.
             Dim outBufferSize As Integer = 1024 * 1024
 
-            journalDataBuffer = Marshal.AllocHGlobal(inBufferSize)
-            usnRecordsBuffer = Marshal.AllocHGlobal(outBufferSize)
+            ' The buffers and the volume handle are released however the read ends.
+            Try
+                journalDataBuffer = Marshal.AllocHGlobal(inBufferSize)
+                usnRecordsBuffer = Marshal.AllocHGlobal(outBufferSize)
 
-            ZeroMemory(journalDataBuffer, New UIntPtr(CUInt(inBufferSize)))
-            ZeroMemory(usnRecordsBuffer, New UIntPtr(CUInt(outBufferSize)))
+                ZeroMemory(journalDataBuffer, New UIntPtr(CUInt(inBufferSize)))
+                ZeroMemory(usnRecordsBuffer, New UIntPtr(CUInt(outBufferSize)))
 
-            ' False because the fresh buffer holds no earlier structure to release.
-            Marshal.StructureToPtr(rdJournal, journalDataBuffer, False)
+                ' False because the fresh buffer holds no earlier structure to release.
+                Marshal.StructureToPtr(rdJournal, journalDataBuffer, False)
 
-            While True
-                Dim bytesReturned As Integer = 0
-                Dim ok As Boolean = DeviceIoControl( _
-                    hVolume, _
-                    FSCTL_READ_USN_JOURNAL, _
-                    journalDataBuffer, _
-                    inBufferSize, _
-                    usnRecordsBuffer, _
-                    outBufferSize, _
-                    bytesReturned, _
-                    IntPtr.Zero)
+                While True
+                    Dim bytesReturned As Integer = 0
+                    Dim ok As Boolean = DeviceIoControl( _
+                        hVolume, _
+                        FSCTL_READ_USN_JOURNAL, _
+                        journalDataBuffer, _
+                        inBufferSize, _
+                        usnRecordsBuffer, _
+                        outBufferSize, _
+                        bytesReturned, _
+                        IntPtr.Zero)
 
-                Dim curUsnValue As Long
-                Dim recordOffset As Integer
-                If Not ok Then
-                    Dim err As Integer = Marshal.GetLastWin32Error()
-                    If err = ERROR_HANDLE_EOF Then
-                        ' 已到尾部，正常退出
-                        Exit While
-                    Else
-                        ' Any error other than end of journal ends the whole read with an
-                        ' exception.
-                        Throw New IOException("FSCTL_READ_USN_JOURNAL error " & err & ": " & (New ComponentModel.Win32Exception(err)).Message)
+                    Dim curUsnValue As Long
+                    Dim recordOffset As Integer
+                    If Not ok Then
+                        Dim err As Integer = Marshal.GetLastWin32Error()
+                        If err = ERROR_HANDLE_EOF Then
+                            ' 已到尾部，正常退出
+                            Exit While
+                        Else
+                            ' Any error other than end of journal ends the whole read with an
+                            ' exception.
+                            Throw New IOException("FSCTL_READ_USN_JOURNAL error " & err & ": " & (New ComponentModel.Win32Exception(err)).Message)
+                        End If
                     End If
-                End If
 
-                If bytesReturned < 8 Then
-                    ' 返回数据不足一个 long，无下一个 Usn，可以退出
-                    Exit While
-                End If
-
-                ' 下一个 Usn 值 (CurrentUsn)
-                curUsnValue = Marshal.ReadInt64(usnRecordsBuffer, 0)
-
-                ' 解析记录
-                recordOffset = 8 ' 从第二项起始偏移开始
-                ' Each version 2 record has a 60-byte fixed part (length through name offset)
-                ' before the name, so a tail shorter than that holds no complete record.
-                While recordOffset + 60 <= bytesReturned
-
-                    Dim recordLength As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset)
-                    ' A length below 60 would stop the offset from advancing or land it inside a
-                    ' record, so parsing of this buffer ends there; a record running past the
-                    ' returned bytes is also dropped.
-                    If recordLength < 60 OrElse recordOffset + recordLength > bytesReturned Then
+                    If bytesReturned < 8 Then
+                        ' 返回数据不足一个 long，无下一个 Usn，可以退出
                         Exit While
                     End If
 
-                    ' Only major version 2 is parsed below; records of any other version are
-                    ' stepped over by their length without being read.
-                    Dim version As Short = Marshal.ReadInt16(usnRecordsBuffer, recordOffset + 4)
-                    Dim revision As Short = Marshal.ReadInt16(usnRecordsBuffer, recordOffset + 6)
+                    ' 下一个 Usn 值 (CurrentUsn)
+                    curUsnValue = Marshal.ReadInt64(usnRecordsBuffer, 0)
 
-                    ' 只处理与我们文件匹配的记录
-                    If version = 2 Then
+                    ' 解析记录
+                    recordOffset = 8 ' 从第二项起始偏移开始
+                    ' Each version 2 record has a 60-byte fixed part (length through name offset)
+                    ' before the name, so a tail shorter than that holds no complete record.
+                    While recordOffset + 60 <= bytesReturned
 
-                        Dim frn As Long = Marshal.ReadInt64(usnRecordsBuffer, recordOffset + 8)
-                        ' Only records with this file's reference number become rows; the rest of
-                        ' the volume's journal is still read and skipped.
-                        If frn = thisFileFRN Then
-
-                            Dim parentFRN As Long = Marshal.ReadInt64(usnRecordsBuffer, recordOffset + 16)
-                            Dim usnVal As Long = Marshal.ReadInt64(usnRecordsBuffer, recordOffset + 24)
-                            Dim timestamp As Long = Marshal.ReadInt64(usnRecordsBuffer, recordOffset + 32)
-                            Dim reason As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset + 40)
-                            Dim sourceInfo As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset + 44)
-                            Dim securityId As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset + 48)
-                            Dim attributes As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset + 52)
-                            Dim nameLen As Short = Marshal.ReadInt16(usnRecordsBuffer, recordOffset + 56)
-                            Dim nameOffset As Short = Marshal.ReadInt16(usnRecordsBuffer, recordOffset + 58)
-                            Dim name As String = ""
-                            ' nameLen and nameOffset are byte counts from the record start, and
-                            ' the name is UTF-16 without a terminator, so 18 bytes give 9
-                            ' characters; the guard keeps the read inside this record.
-                            If nameLen > 0 AndAlso nameOffset >= 60 AndAlso (nameOffset + nameLen) <= recordLength Then
-                                name = Marshal.PtrToStringUni(IntPtr.Add(usnRecordsBuffer, CInt(recordOffset + nameOffset)), CInt(nameLen \ 2))
-                            End If
-
-                            ' 转换时间戳
-                            Dim utcDateTime As DateTime
-                            Try
-                                ' FromFileTimeUtc throws for negative or out-of-range file times,
-                                ' and such records get DateTime.MinValue; the stored value is
-                                ' converted to local time.
-                                utcDateTime = DateTime.FromFileTimeUtc(timestamp).ToLocalTime()
-                            Catch
-                                utcDateTime = DateTime.MinValue
-                            End Try
-
-                            Dim r As DataRow = dt.NewRow
-                            r("FechaHora") = utcDateTime
-                            r("Accion") = ReasonToString(reason)
-                            r("Nombre") = name
-                            r("FRN") = frn.ToString("X16")
-                            r("ParentFRN") = parentFRN.ToString("X16")
-                            r("USN") = usnVal
-                            r("Atributos") = attributes.ToString("X8")
-                            r("SecurityId") = securityId
-                            r("SourceInfo") = sourceInfo.ToString("X8")
-                            r("Version") = version.ToString() & "." & revision.ToString()
-                            dt.Rows.Add(r)
+                        Dim recordLength As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset)
+                        ' A length below 60 would stop the offset from advancing or land it inside a
+                        ' record, so parsing of this buffer ends there; a record running past the
+                        ' returned bytes is also dropped.
+                        If recordLength < 60 OrElse recordOffset + recordLength > bytesReturned Then
+                            Exit While
                         End If
 
+                        ' Only major version 2 is parsed below; records of any other version are
+                        ' stepped over by their length without being read.
+                        Dim version As Short = Marshal.ReadInt16(usnRecordsBuffer, recordOffset + 4)
+                        Dim revision As Short = Marshal.ReadInt16(usnRecordsBuffer, recordOffset + 6)
+
+                        ' 只处理与我们文件匹配的记录
+                        If version = 2 Then
+
+                            Dim frn As Long = Marshal.ReadInt64(usnRecordsBuffer, recordOffset + 8)
+                            ' Only records with this file's reference number become rows; the rest of
+                            ' the volume's journal is still read and skipped.
+                            If frn = thisFileFRN Then
+
+                                Dim parentFRN As Long = Marshal.ReadInt64(usnRecordsBuffer, recordOffset + 16)
+                                Dim usnVal As Long = Marshal.ReadInt64(usnRecordsBuffer, recordOffset + 24)
+                                Dim timestamp As Long = Marshal.ReadInt64(usnRecordsBuffer, recordOffset + 32)
+                                Dim reason As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset + 40)
+                                Dim sourceInfo As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset + 44)
+                                Dim securityId As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset + 48)
+                                Dim attributes As Integer = Marshal.ReadInt32(usnRecordsBuffer, recordOffset + 52)
+                                Dim nameLen As Short = Marshal.ReadInt16(usnRecordsBuffer, recordOffset + 56)
+                                Dim nameOffset As Short = Marshal.ReadInt16(usnRecordsBuffer, recordOffset + 58)
+                                Dim name As String = ""
+                                ' nameLen and nameOffset are byte counts from the record start, and
+                                ' the name is UTF-16 without a terminator, so 18 bytes give 9
+                                ' characters; the guard keeps the read inside this record.
+                                If nameLen > 0 AndAlso nameOffset >= 60 AndAlso (nameOffset + nameLen) <= recordLength Then
+                                    name = Marshal.PtrToStringUni(IntPtr.Add(usnRecordsBuffer, CInt(recordOffset + nameOffset)), CInt(nameLen \ 2))
+                                End If
+
+                                ' 转换时间戳
+                                Dim utcDateTime As DateTime
+                                Try
+                                    ' FromFileTimeUtc throws for negative or out-of-range file times,
+                                    ' and such records get DateTime.MinValue; the stored value is
+                                    ' converted to local time.
+                                    utcDateTime = DateTime.FromFileTimeUtc(timestamp).ToLocalTime()
+                                Catch
+                                    utcDateTime = DateTime.MinValue
+                                End Try
+
+                                Dim r As DataRow = dt.NewRow
+                                r("FechaHora") = utcDateTime
+                                r("Accion") = ReasonToString(reason)
+                                r("Nombre") = name
+                                r("FRN") = frn.ToString("X16")
+                                r("ParentFRN") = parentFRN.ToString("X16")
+                                r("USN") = usnVal
+                                r("Atributos") = attributes.ToString("X8")
+                                r("SecurityId") = securityId
+                                r("SourceInfo") = sourceInfo.ToString("X8")
+                                r("Version") = version.ToString() & "." & revision.ToString()
+                                dt.Rows.Add(r)
+                            End If
+
+                        End If
+
+                        recordOffset += recordLength
+                    End While
+
+                    ' 如果已经读到最新进度（CurrentUsn ～ NextUsn止）则退出循环
+                    If curUsnValue <= rdJournal.StartUsn OrElse curUsnValue >= journal.NextUsn Then
+                        Exit While
                     End If
 
-                    recordOffset += recordLength
+                    rdJournal.StartUsn = curUsnValue
+                    ' StartUsn is the first field of the marshalled input, so writing 8 bytes at
+                    ' offset 0 updates the next request without marshalling the structure again.
+                    Marshal.WriteInt64(journalDataBuffer, 0, curUsnValue) ' 更新起始 USN
                 End While
-
-                ' 如果已经读到最新进度（CurrentUsn ～ NextUsn止）则退出循环
-                If curUsnValue <= rdJournal.StartUsn OrElse curUsnValue >= journal.NextUsn Then
-                    Exit While
-                End If
-
-                rdJournal.StartUsn = curUsnValue
-                ' StartUsn is the first field of the marshalled input, so writing 8 bytes at
-                ' offset 0 updates the next request without marshalling the structure again.
-                Marshal.WriteInt64(journalDataBuffer, 0, curUsnValue) ' 更新起始 USN
-            End While
-
-            If journalDataBuffer <> IntPtr.Zero Then Marshal.FreeHGlobal(journalDataBuffer)
-            If usnRecordsBuffer <> IntPtr.Zero Then Marshal.FreeHGlobal(usnRecordsBuffer)
-            CloseHandle(hVolume)
+            Finally
+                If journalDataBuffer <> IntPtr.Zero Then Marshal.FreeHGlobal(journalDataBuffer)
+                If usnRecordsBuffer <> IntPtr.Zero Then Marshal.FreeHGlobal(usnRecordsBuffer)
+                CloseHandle(hVolume)
+            End Try
 
             Return dt
         End Function

@@ -166,7 +166,19 @@ Public Class PresetTests
         Assert.False(IO.File.Exists(fifa))
         AppConfig.ExtractFiles(False, True, True, True, True, True, True, True, True, True, True)
         Assert.False(IO.File.Exists(fifa))
+        ' A tool of no known name (the report tool) keeps its own name, not another tool's.
+        Dim tool As Func(Of String, String) = Function(name) IO.Path.Combine(AppConfig.WorkDirectory, name)
+        IO.File.Delete(tool("aida64.exe"))
+        IO.File.Delete(tool("d3l.exe"))
         AppConfig.ExtractFiles(True, False, False, False, False, False, False, False, False, False, False)
         Assert.True(IO.File.Exists(fifa))
+        Assert.True(IO.File.Exists(tool("aida64.exe")))
+        Assert.False(IO.File.Exists(tool("d3l.exe")))
+
+        For Each name In {"d3l.exe", "d6l.exe", "pmf.exe"}
+            IO.File.WriteAllText(tool(name), "")
+        Next
+        AppConfig.DeleteExecutables(False, False, True, True, False, False, False, False, True, False, False)
+        Assert.All({"d3l.exe", "d6l.exe", "pmf.exe"}, Sub(name) Assert.False(IO.File.Exists(tool(name))))
     End Sub
 End Class

@@ -113,6 +113,8 @@ Public Class NumberTests
         Assert.Equal(CByte(4), BusInfo.GetPCIeLanes(3000, PcieLinks.PCIE_LINK_SPEED.PcieGen3))
         Assert.Equal(CByte(16), BusInfo.GetPCIeLanes(30000, PcieLinks.PCIE_LINK_SPEED.PcieGen4))
         Assert.Equal(CByte(1), BusInfo.GetPCIeLanes(100, PcieLinks.PCIE_LINK_SPEED.PcieGen1))
+        Assert.Equal(CByte(2), BusInfo.GetPCIeLanes(1260, PcieLinks.PCIE_LINK_SPEED.PcieGen3))
+        Assert.Equal(CByte(1), BusInfo.GetPCIeLanes(840, PcieLinks.PCIE_LINK_SPEED.PcieGen3))
         Assert.Equal(CByte(0), BusInfo.GetPCIeLanes(3000, PcieLinks.PCIE_LINK_SPEED.PciePciCompatibleSpeed))
         Assert.Equal(CByte(0), BusInfo.GetPCIeLanes(0, PcieLinks.PCIE_LINK_SPEED.PcieGen3))
     End Sub

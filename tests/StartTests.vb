@@ -50,5 +50,6 @@ Public Class StartTests
         Assert.False(SystemUtils.IsUrlReachable("http://127.0.0.1:1/"))
         Assert.Equal(Environment.UserName = "root", SystemUtils.IsAdminMode())
         Assert.Equal(IntPtr.Size = 8, AppConfig.IsWindows64B)
+        Assert.Equal(AppConfig.WorkDirectory & "\" & BitConverter.ToString(Text.Encoding.UTF8.GetBytes(Environment.UserName)).Replace("-", "") & ".exe", AppConfig.ProbeExecutableReady)
     End Sub
 End Class

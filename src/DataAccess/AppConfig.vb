@@ -53,10 +53,11 @@ Public Class AppConfig
     ''' rows or the serial is null.
     ''' </summary>
     Private Shared Function ReadComputerSerial() As String
-        Dim searcher As New ManagementObjectSearcher("SELECT SerialNumber FROM Win32_BaseBoard")
-        For Each info As ManagementObject In searcher.Get()
-            Return info("SerialNumber")?.ToString().Trim()
-        Next
+        Using searcher As New ManagementObjectSearcher("SELECT SerialNumber FROM Win32_BaseBoard")
+            For Each info As ManagementObject In searcher.Get()
+                Return info("SerialNumber")?.ToString().Trim()
+            Next
+        End Using
         Return Nothing
     End Function
     ''' <summary>
@@ -162,6 +163,8 @@ Public Class AppConfig
             startInfo.CreateNoWindow = True
             startInfo.WindowStyle = ProcessWindowStyle.Hidden
             Using proc As Process = Process.Start(startInfo)
+                ' The redirected output is read to its end, so a full pipe cannot stop the command.
+                proc.StandardOutput.ReadToEnd()
                 proc.WaitForExit()
             End Using
         Catch ex As Exception
@@ -174,7 +177,7 @@ Public Class AppConfig
         RunCommand(Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + Path.DirectorySeparatorChar + "aida64.exe /R " + Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + Path.DirectorySeparatorChar & ToHex(UserTag) + ".xml /XML " + "/CUSTOM profile.rpf  /SUM" + " /SILENT" + " /LANGEN")
     End Sub
     Private Shared Function GetProbeExecutableReady() As String
-        Return ProbeExecutableReady = (Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + "\" + ToHex(UserTag) + ".exe")
+        Return (Path.Combine(Path.GetTempPath(), ToHex(MachineTag)) + "\" + ToHex(UserTag) + ".exe")
     End Function
     Public Shared Function ValidateSetup() As Boolean
 
@@ -245,7 +248,8 @@ Public Class AppConfig
                 End If
 
                 ' Later matches override earlier ones. A resource matching none of these names
-                ' keeps DstFName from the previous iteration, which starts as "d3l.exe".
+                ' keeps its own name, without the assembly prefix.
+                DstFName = ResourceName
                 If ResourceName.ToLower.Contains("fifa") Then DstFName = "fifa.exe"
                 If ResourceName.ToLower.Contains("emx") Then DstFName = "emx.exe"
 
@@ -332,7 +336,16 @@ Public Class AppConfig
         ' does not exist.
         If FIFA = True Then File.Delete(Path.Combine({WorkDirectory}) & "/fifa.exe")
         If EMX = True Then File.Delete(Path.Combine({WorkDirectory}) & "/emx.exe")
-        If DSPD_32L = True Then File.Delete(Path.Combine({WorkDirectory}) & "/DiskSpd32L.exe")
+        If DSPD_32L = True Then File.Delete(Path.Combine({WorkDirectory}) & "/d3l.exe")
+        If DSPD_64L = True Then File.Delete(Path.Combine({WorkDirectory}) & "/d6l.exe")
+        If MI3 = True Then File.Delete(Path.Combine({WorkDirectory}) & "/mi3.exe")
+        If MI6 = True Then File.Delete(Path.Combine({WorkDirectory}) & "/mi6.exe")
+        ' The exif tools stand unpacked in their folders.
+        If ZEI3 = True AndAlso Directory.Exists(Path.Combine({WorkDirectory}) & "/zei3") Then Directory.Delete(Path.Combine({WorkDirectory}) & "/zei3", True)
+        If ZEI6 = True AndAlso Directory.Exists(Path.Combine({WorkDirectory}) & "/zei6") Then Directory.Delete(Path.Combine({WorkDirectory}) & "/zei6", True)
+        If FMG = True Then File.Delete(Path.Combine({WorkDirectory}) & "/pmf.exe")
+        If FPL = True Then File.Delete(Path.Combine({WorkDirectory}) & "/pfy.exe")
+        If FPR = True Then File.Delete(Path.Combine({WorkDirectory}) & "/rbp.exe")
 
         Return 1
     End Function

@@ -57,9 +57,9 @@ Public Class BusInfo
       Return 16
     ElseIf lanesNecesarias > 5.5 Then
       Return 8
-    ElseIf lanesNecesarias > 1.35 Then
+    ElseIf lanesNecesarias > 2.75 Then
       Return 4
-    ElseIf lanesNecesarias > 0.75 Then
+    ElseIf lanesNecesarias > 1.35 Then
       Return 2
     Else
       Return 1

@@ -97,11 +97,14 @@ Public Class StorageDevice
         Dim CS As String = "Data Source=" + IO.Path.Combine(DBPath, "dbd.db")
         Dim con As New SqliteConnection(CS)
         con.Open()
-        Dim cmd As SqliteCommand = con.CreateCommand()
-        Dim dst As String = IO.Path.Combine(AppConfig.RootPath, dst_PathAfterRoot)
-        cmd.CommandText = System.IO.File.ReadAllText(IO.Path.Combine(dst, "dst.sqlite"))
-        result = cmd.ExecuteScalar()
-        con.Close()
+        Try
+            Dim cmd As SqliteCommand = con.CreateCommand()
+            Dim dst As String = IO.Path.Combine(AppConfig.RootPath, dst_PathAfterRoot)
+            cmd.CommandText = System.IO.File.ReadAllText(IO.Path.Combine(dst, "dst.sqlite"))
+            result = cmd.ExecuteScalar()
+        Finally
+            con.Close()
+        End Try
         Return result
     End Function
 

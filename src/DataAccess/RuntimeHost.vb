@@ -15,8 +15,8 @@ Public Class RuntimeHost
                 _APIEnabled = False
             End If
             Try
-                If My.Computer.Network.Ping("https://perfmirror.example/") Then
-                    _APIEnabled = True
+                If My.Computer.Network.Ping(New Uri("https://perfmirror.example/")) Then
+                    _APIEnabled = value
                 End If
 
             Catch

@@ -102,21 +102,22 @@ Namespace DataAccess
             ' dbd_PathAfterRoot is what separates the folder from "dbd.db".
             Dim DB As New SqliteConnection("Data Source=" & IO.Path.Combine(RootPath, dbd_PathAfterRoot) & "dbd.db")
             DB.Open()
+            Try
+                Dim DBCommand As SqliteCommand = DB.CreateCommand
+                ' The whole script file is sent as one command text.
+                DBCommand.CommandText = IO.File.ReadAllText(f)
 
-            Dim DBCommand As SqliteCommand = DB.CreateCommand
-            ' The whole script file is sent as one command text.
-            DBCommand.CommandText = IO.File.ReadAllText(f)
-
-            If NonQuery = True Then
-                ' The affected row count is returned as text.
-                result = DBCommand.ExecuteNonQuery
-            Else
-                ' With NonQuery False, the script must return a row. The first column of the first
-                ' row comes back as text.
-                result = DBCommand.ExecuteScalar.ToString
-            End If
-
-            DB.Close()
+                If NonQuery = True Then
+                    ' The affected row count is returned as text.
+                    result = DBCommand.ExecuteNonQuery
+                Else
+                    ' With NonQuery False, the script must return a row. The first column of the
+                    ' first row comes back as text.
+                    result = DBCommand.ExecuteScalar.ToString
+                End If
+            Finally
+                DB.Close()
+            End Try
             Return result
         End Function
 
@@ -137,7 +138,7 @@ Namespace DataAccess
                 Case (lcE >= 12)
                     Return ((Capacity / 1000000000000).ToString(IIf(Decimals = False, "F0", "F4"), CultureInfo.InvariantCulture) + " TB")
                 Case (lcE >= 9)
-                    Return ((Capacity / 1000000000).ToString(IIf(Decimals = False, "F0", "F2"), CultureInfo.InvariantCulture) + " G.")
+                    Return ((Capacity / 1000000000).ToString(IIf(Decimals = False, "F0", "F2"), CultureInfo.InvariantCulture) + " GB")
                 Case (lcE >= 6)
                     Return ((Capacity / 1000000).ToString(IIf(Decimals = False, "F0", "F2"), CultureInfo.InvariantCulture) + " MB")
                 Case (lcE >= 3)

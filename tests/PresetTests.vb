@@ -33,7 +33,7 @@ Public Class PresetTests
     Public Sub CustomProfile_DecryptsItsFileWithTheTypedKey_AndAppliesTheChoices()
         Dim folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "presets/custom")
         IO.Directory.CreateDirectory(folder)
-        Dim write As String = "--name=wr1 --readwrite=write --size=1000 --iodepth=1 --numjobs=1 "
+        Dim write As String = "--name=wr1 --readwrite=write --size=1000 --numjobs=1 --iodepth=1"
         IO.File.WriteAllText(IO.Path.Combine(folder, "custom_preset_2.dstcp"), CryptoHelper.EncryptPreset(Job, "k42") & "|" & CryptoHelper.EncryptPreset(write, "k42"))
 
         Dim builder As New PresetBuilder()
@@ -47,7 +47,7 @@ Public Class PresetTests
         Assert.DoesNotContain("--filename=", command)
         Assert.StartsWith(" --status-interval=1000ms ", builder.CommandAllJobs)
 
-        Assert.Equal(2, Answering(Function() builder.GetSetCommands(Profile2.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.WriteAndRead, "", False), "k42").Count)
+        Assert.Equal(2, Answering(Function() builder.GetSetCommands(Profile2.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.WriteAndRead, "", False, 0, 4), "k42").Count)
         Assert.Null(Answering(Function() builder.GetSetCommands(Profile2.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.Read, "", False), "wrong"))
     End Sub
 

@@ -38,8 +38,8 @@ Public Class PresetBuilder
     ''' Replaces the values of --size=, --filesize= and --io_size= with a byte count. Each search
     ''' includes the dashes and the equals sign, so --size= does not match inside --filesize= or
     ''' --io_size=, which is why three separate passes are needed. A found option must be followed
-    ''' by a space. If it ends the string, IndexOf returns -1, Substring throws, and FillPreset
-    ''' counts the build as failed.
+    ''' by a space, which FillPreset adds after the last option; without one, IndexOf returns -1
+    ''' and Substring throws.
     ''' </summary>
     Private Function ReplaceSizeInCommand(CustomSizeInBytes As Long, D As String) As String
         Dim IndexOfsize0 As Integer = D.IndexOf("--size=")
@@ -185,6 +185,8 @@ Public Class PresetBuilder
             ' the caller instead of setting CommandError, and the lists built so far stay as they
             ' are.
             Dim Command As String = CryptoHelper.DecryptPreset(e, UserKey)
+            ' The replace steps find an option's end at the next space, so the last option gets one.
+            If Not Command.EndsWith(" ") Then Command &= " "
             Fias = CommandToPreset(Command)
 
             Try

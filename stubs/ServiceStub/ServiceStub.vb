@@ -2,8 +2,9 @@
 ' library's clients (src/DataAccess/api, src/Core/api) call, served on http://127.0.0.1:<port>/
 ' (default 8731) by HttpListener. SOAP 1.1 document/literal, namespace http://tempuri.org/; the
 ' operation is the SOAPAction's last part, whatever the path. What it is sent is kept in memory
-' for its run. The licence server and the licence grant always refuse; e-mail verification keys
-' are printed here instead of mailed. GET /bes/<n> shows the stored upload n.
+' for its run; an upload that repeats a stored one is refused. The licence server and the licence
+' grant always refuse; e-mail verification keys are printed here instead of mailed. GET /bes/<n>
+' shows the stored upload n.
 Imports System.Net
 Imports System.Xml
 Imports System.Xml.Serialization

@@ -24,7 +24,8 @@ Public Class CommandRecord : Inherits NamedEntity
 
     ''' <summary>
     ''' Returns the option's value, or sets ArgumentExist for a bare flag. The option text ends at
-    ''' the next space or the end of the line. Example: "db" in "--db=x.sqlite run " gives x.sqlite and leaves "run ".
+    ''' the next space or the end of the line. Example: "db" in "--db=x.sqlite run " gives x.sqlite
+    ''' and leaves "run ".
     ''' </summary>
     Public Shared Function GetParamValue(Param As String, CmdString As String) As pre_c_LineValue
         Result = New pre_c_LineValue()

@@ -1053,7 +1053,8 @@ Public Class PresetBuilder
 
         ' CommandAllJobs is rebuilt here from fixed text whatever RealTime is, and holds the jobs
         ' that Mode chooses (all eight for WriteAndRead) as one fio command line. Options before
-        ' the first --name apply to every job. Each --name starts a job that takes the options after it.
+        ' the first --name apply to every job. Each --name starts a job that takes the options
+        ' after it.
         CommandAllJobs = " --unified_rw_reporting=2 --status-interval=2000ms --eta=always "
         ' Every job carries --stonewall, and each after the first names its predecessor in
         ' --wait_for, so the jobs run one at a time in the order written. The three timed read

@@ -37,7 +37,7 @@ Public Class PresetTests
         IO.File.WriteAllText(IO.Path.Combine(folder, "custom_preset_2.dstcp"), CryptoHelper.EncryptPreset(Job, "k42") & "|" & CryptoHelper.EncryptPreset(write, "k42"))
 
         Dim builder As New PresetBuilder()
-        Dim presets = Answering(Function() builder.GetSetCommands(Profile2.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.Write, "E", True, 2, 16, 3, "1"), "k42")
+        Dim presets = Answering(Function() builder.GetSetCommands(Profile.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.Write, "E", True, 2, 16, 3, "1"), "k42")
         Assert.Equal("wr1", presets.Single().Main.name)
         Dim command As String = builder.Commands.Single()
         Assert.Contains(" --size=2000000000 ", command)
@@ -47,16 +47,16 @@ Public Class PresetTests
         Assert.DoesNotContain("--filename=", command)
         Assert.StartsWith(" --status-interval=1000ms ", builder.CommandAllJobs)
 
-        Assert.Equal(2, Answering(Function() builder.GetSetCommands(Profile2.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.WriteAndRead, "", False, 0, 4), "k42").Count)
-        Assert.Null(Answering(Function() builder.GetSetCommands(Profile2.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.Read, "", False), "wrong"))
+        Assert.Equal(2, Answering(Function() builder.GetSetCommands(Profile.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.WriteAndRead, "", False, 0, 4), "k42").Count)
+        Assert.Null(Answering(Function() builder.GetSetCommands(Profile.pro_e_Profiles.Custom, 1, PresetBuilder.Mode.Read, "", False), "wrong"))
     End Sub
 
     <Fact>
     Public Sub GeneralProfile_KeepsItsStoredPresetsEncrypted()
         Dim builder As New PresetBuilder()
-        Assert.Null(Answering(Function() builder.GetSetCommands(Profile2.pro_e_Profiles.General, PresetBuilder.ben_e_profile_General.Office, PresetBuilder.Mode.Read, "", False)))
+        Assert.Null(Answering(Function() builder.GetSetCommands(Profile.pro_e_Profiles.General, PresetBuilder.ben_e_profile_General.Office, PresetBuilder.Mode.Read, "", False)))
         Assert.StartsWith("Random read (Opening small config files", PresetBuilder.CommandDescriptions)
-        Assert.Null(builder.GetSetCommands(Profile2.pro_e_Profiles.Gaming, 0, PresetBuilder.Mode.Read, "", False))
+        Assert.Null(builder.GetSetCommands(Profile.pro_e_Profiles.Gaming, 0, PresetBuilder.Mode.Read, "", False))
     End Sub
 
     <Fact>

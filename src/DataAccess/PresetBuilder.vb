@@ -7,7 +7,7 @@ Namespace DataAccess
 ''' so an instance holds only its latest build.
 ''' </summary>
 Public Class PresetBuilder
-    Inherits Profile2
+    Inherits Profile
 
     ''' <summary>
     ''' Each build assigns a new list, so a list a caller took from an earlier build keeps its old
@@ -123,8 +123,7 @@ Public Class PresetBuilder
     ''' of 0 or 1 the command comes back unchanged.
     ''' </summary>
     Private Function ReplaceFilenames(D As String) As String
-        Dim CustomThreads As Byte = 1
-        CustomThreads = CommandRecord.GetParamValue("numjobs", D).ParamValue
+        Dim CustomThreads As Byte = CommandRecord.GetParamValue("numjobs", D).ParamValue
 
         If CustomThreads <= 1 Then Return D
 
@@ -164,8 +163,7 @@ Public Class PresetBuilder
         If realtime Then
             ' The status interval goes into CommandAllJobs only, never into the individual
             ' Commands entries.
-            Dim Report As String = " --status-interval=1000ms "
-            CommandAllJobs &= Report
+            CommandAllJobs &= " --status-interval=1000ms "
         End If
 
         Dim FiasArray() As String = CmdsArray.Split("|")
@@ -369,11 +367,10 @@ Public Class PresetBuilder
                         Return CommandsFia
                 End Select
             Case pro_e_Profiles.Custom
-                Dim UserKey As String = ""
                 ' Spaces are removed everywhere, not just trimmed, so "ab cd" and "abcd" give the
                 ' same key. InputBox returns an empty string on Cancel, which counts the same as
                 ' no key.
-                UserKey = InputBox("Enter the Private Preset Key that might be associated with this preset. Or leave empty if this preset does not use a Private Preset Key. ONLY_STANDARD_CHARS_AND_NUMBERS (no spaces)", "Private Preset Key", "").Trim.Replace(" ", "")
+                Dim UserKey As String = InputBox("Enter the Private Preset Key that might be associated with this preset. Or leave empty if this preset does not use a Private Preset Key. ONLY_STANDARD_CHARS_AND_NUMBERS (no spaces)", "Private Preset Key", "").Trim.Replace(" ", "")
 
                 ' Files are numbered from 1 while PresetIndex starts at 0, so index 0 reads
                 ' custom_preset_1.dstcp from presets/custom under the application folder. A
@@ -416,8 +413,8 @@ Public Class PresetBuilder
 
 #Region "Variable Read Commands"
         If Mode = Mode.Read Or Mode = Mode.WriteAndRead Then
-            'soruce: https://www.thewindowsclub.com/how-to-measure-the-performance-reading-writing-of-a-disk-in-windows
-            Dim Fias As New FioSettings
+            'source: https://www.thewindowsclub.com/how-to-measure-the-performance-reading-writing-of-a-disk-in-windows
+            Dim Fias_RE_Seq As New FioSettings
 
             Dim MainRE_Seq As New FioSettings.fia_s_Main
             MainRE_Seq.name = "re_ASSSD_Seq"
@@ -457,7 +454,6 @@ Public Class PresetBuilder
             }
 
             Dim IOEngineRE_Seq As New FioSettings.fia_s_IOEngine
-            IOEngineRE_Seq = Nothing
             IOEngineRE_Seq.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
             Dim IODepthRE_Seq As New FioSettings.fia_s_IODepth
@@ -466,21 +462,20 @@ Public Class PresetBuilder
             IODepthRE_Seq.iodepth_batch_complete_min = 1
 
             Dim ThreadsRE_Seq As New FioSettings.fia_s_Threads
-            ThreadsRE_Seq.thread = -1
             ThreadsRE_Seq.nice = -19
             ThreadsRE_Seq.thread = FioSettings.fia_e_Include_Empty.Yes
             ThreadsRE_Seq.cpus_allowed = "1"
 
-            Fias.Main = MainRE_Seq
-            Fias.IOType = IOTypeRE_Seq
-            Fias.BlockSize = BlockSizeRE_Seq
-            Fias.BuffersAndMem = BuffersAndMemRE_Seq
-            Fias.IOSize = IOSizeRE_Seq
-            Fias.IOEngine = IOEngineRE_Seq
-            Fias.IODepth = IODepthRE_Seq
-            Fias.Threads = ThreadsRE_Seq
+            Fias_RE_Seq.Main = MainRE_Seq
+            Fias_RE_Seq.IOType = IOTypeRE_Seq
+            Fias_RE_Seq.BlockSize = BlockSizeRE_Seq
+            Fias_RE_Seq.BuffersAndMem = BuffersAndMemRE_Seq
+            Fias_RE_Seq.IOSize = IOSizeRE_Seq
+            Fias_RE_Seq.IOEngine = IOEngineRE_Seq
+            Fias_RE_Seq.IODepth = IODepthRE_Seq
+            Fias_RE_Seq.Threads = ThreadsRE_Seq
 
-            AllCommands.Add(Fias)
+            AllCommands.Add(Fias_RE_Seq)
             ' --loop=9 over --size=1g makes the job pass over the 1 GiB file nine times, about 9
             ' GiB in all. --unlink=1 deletes the file when the job ends.
             RawCommands.Add(" --unified_rw_reporting=2 " &
@@ -515,52 +510,50 @@ Public Class PresetBuilder
             MainRE_4K.filename = DriveLetter & "\:\" & MainRE_4K.name & ".fifa"
             MainRE_4K.numjobs = 1
 
-            Dim IOTypeNumberOne As New FioSettings.fia_s_IOType
-            IOTypeNumberOne.direct = True
-            IOTypeNumberOne.buffered = False
-            IOTypeNumberOne.readwrite = FioSettings.fia_e_IOType_readwrite.randread
-            IOTypeNumberOne.fallocate = FioSettings.fia_e_IOType_fallocate.native
-            IOTypeNumberOne.offset_align = 4096
-            IOTypeNumberOne.norandommap = FioSettings.fia_e_Include_Empty.Yes
+            Dim IOTypeRE_4K As New FioSettings.fia_s_IOType
+            IOTypeRE_4K.direct = True
+            IOTypeRE_4K.buffered = False
+            IOTypeRE_4K.readwrite = FioSettings.fia_e_IOType_readwrite.randread
+            IOTypeRE_4K.fallocate = FioSettings.fia_e_IOType_fallocate.native
+            IOTypeRE_4K.offset_align = 4096
+            IOTypeRE_4K.norandommap = FioSettings.fia_e_Include_Empty.Yes
 
-            Dim BlockSizeNumberOne As New FioSettings.fia_s_BlockSize
-            BlockSizeNumberOne.blocksize = New FioSettings.IntegerLimitedArray({4096}, 1)
-            BlockSizeNumberOne.blockalign = New FioSettings.IntegerLimitedArray({4096}, 1)
+            Dim BlockSizeRE_4K As New FioSettings.fia_s_BlockSize
+            BlockSizeRE_4K.blocksize = New FioSettings.IntegerLimitedArray({4096}, 1)
+            BlockSizeRE_4K.blockalign = New FioSettings.IntegerLimitedArray({4096}, 1)
 
-            Dim BuffersAndMemNumberOne As New FioSettings.fia_s_BuffersAndMem
-            BuffersAndMemNumberOne.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
-            BuffersAndMemNumberOne.invalidate = True
-            BuffersAndMemNumberOne.sync = FioSettings.fia_e_BuffersAndMem_sync.none
+            Dim BuffersAndMemRE_4K As New FioSettings.fia_s_BuffersAndMem
+            BuffersAndMemRE_4K.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
+            BuffersAndMemRE_4K.invalidate = True
+            BuffersAndMemRE_4K.sync = FioSettings.fia_e_BuffersAndMem_sync.none
 
-            Dim IOSizeNumberOne As New FioSettings.fia_s_IOSize
+            Dim IOSizeRE_4K As New FioSettings.fia_s_IOSize
             ' 1024 * 1024 * 100 = 104,857,600 bytes (100 MiB).
-            IOSizeNumberOne.size = New FioSettings.fia_s_IOSize_size With {
+            IOSizeRE_4K.size = New FioSettings.fia_s_IOSize_size With {
                 .valueInt = 1024 * 1024 * 100
             }
 
 
-            Dim IOEngineNumberOne As New FioSettings.fia_s_IOEngine
-            IOEngineNumberOne = Nothing
-            IOEngineNumberOne.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
+            Dim IOEngineRE_4K As New FioSettings.fia_s_IOEngine
+            IOEngineRE_4K.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
-            Dim IODepthNumberOne As New FioSettings.fia_s_IODepth
-            IODepthNumberOne.iodepth = 1
-            IODepthNumberOne.iodepth_batch_submit = 1
-            IODepthNumberOne.iodepth_batch_complete_min = 1
+            Dim IODepthRE_4K As New FioSettings.fia_s_IODepth
+            IODepthRE_4K.iodepth = 1
+            IODepthRE_4K.iodepth_batch_submit = 1
+            IODepthRE_4K.iodepth_batch_complete_min = 1
 
-            Dim ThreadsNumberOne As New FioSettings.fia_s_Threads
-            ThreadsNumberOne.thread = -1
-            ThreadsNumberOne.nice = -19
-            ThreadsNumberOne.thread = FioSettings.fia_e_Include_Empty.Yes
+            Dim ThreadsRE_4K As New FioSettings.fia_s_Threads
+            ThreadsRE_4K.nice = -19
+            ThreadsRE_4K.thread = FioSettings.fia_e_Include_Empty.Yes
 
             Fias_RE_4K.Main = MainRE_4K
-            Fias_RE_4K.IOType = IOTypeNumberOne
-            Fias_RE_4K.BlockSize = BlockSizeNumberOne
-            Fias_RE_4K.BuffersAndMem = BuffersAndMemNumberOne
-            Fias_RE_4K.IOSize = IOSizeNumberOne
-            Fias_RE_4K.IOEngine = IOEngineNumberOne
-            Fias_RE_4K.IODepth = IODepthNumberOne
-            Fias_RE_4K.Threads = ThreadsNumberOne
+            Fias_RE_4K.IOType = IOTypeRE_4K
+            Fias_RE_4K.BlockSize = BlockSizeRE_4K
+            Fias_RE_4K.BuffersAndMem = BuffersAndMemRE_4K
+            Fias_RE_4K.IOSize = IOSizeRE_4K
+            Fias_RE_4K.IOEngine = IOEngineRE_4K
+            Fias_RE_4K.IODepth = IODepthRE_4K
+            Fias_RE_4K.Threads = ThreadsRE_4K
 
 
             AllCommands.Add(Fias_RE_4K)
@@ -604,10 +597,10 @@ Public Class PresetBuilder
             BlockSizeRE_4K64.blocksize = New FioSettings.IntegerLimitedArray({4096}, 1)
             BlockSizeRE_4K64.blockalign = New FioSettings.IntegerLimitedArray({4096}, 1)
 
-            Dim BuffersAndMemtRE_4K64 As New FioSettings.fia_s_BuffersAndMem
-            BuffersAndMemtRE_4K64.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
-            BuffersAndMemtRE_4K64.invalidate = True
-            BuffersAndMemtRE_4K64.sync = FioSettings.fia_e_BuffersAndMem_sync.none
+            Dim BuffersAndMemRE_4K64 As New FioSettings.fia_s_BuffersAndMem
+            BuffersAndMemRE_4K64.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
+            BuffersAndMemRE_4K64.invalidate = True
+            BuffersAndMemRE_4K64.sync = FioSettings.fia_e_BuffersAndMem_sync.none
 
             Dim IOSizeRE_4K64 As New FioSettings.fia_s_IOSize
             IOSizeRE_4K64.size = New FioSettings.fia_s_IOSize_size With {
@@ -618,7 +611,6 @@ Public Class PresetBuilder
             }
 
             Dim IOEngineRE_4K64 As New FioSettings.fia_s_IOEngine
-            IOEngineRE_4K64 = Nothing
             IOEngineRE_4K64.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
             Dim IODepthRE_4K64 As New FioSettings.fia_s_IODepth
@@ -627,7 +619,6 @@ Public Class PresetBuilder
             IODepthRE_4K64.iodepth_batch_complete_min = 1
 
             Dim ThreadsRE_4K64 As New FioSettings.fia_s_Threads
-            ThreadsRE_4K64.thread = -1
             ThreadsRE_4K64.nice = -19
             ThreadsRE_4K64.thread = 16
 
@@ -635,7 +626,7 @@ Public Class PresetBuilder
             Fias_RE_4K64.Main = MainRE_4K64
             Fias_RE_4K64.IOType = IOTypeRE_4K64
             Fias_RE_4K64.BlockSize = BlockSizeRE_4K64
-            Fias_RE_4K64.BuffersAndMem = BuffersAndMemtRE_4K64
+            Fias_RE_4K64.BuffersAndMem = BuffersAndMemRE_4K64
             Fias_RE_4K64.IOSize = IOSizeRE_4K64
             Fias_RE_4K64.IOEngine = IOEngineRE_4K64
             Fias_RE_4K64.IODepth = IODepthRE_4K64
@@ -698,7 +689,6 @@ Public Class PresetBuilder
             }
 
             Dim IOEngineRE_AccessTimeRandom As New FioSettings.fia_s_IOEngine
-            IOEngineRE_AccessTimeRandom = Nothing
             IOEngineRE_AccessTimeRandom.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
             Dim IODepthRE_AccessTimeRandom As New FioSettings.fia_s_IODepth
@@ -707,7 +697,6 @@ Public Class PresetBuilder
             IODepthRE_AccessTimeRandom.iodepth_batch_complete_min = 1
 
             Dim ThreadsRE_AccessTimeRandom As New FioSettings.fia_s_Threads
-            ThreadsRE_AccessTimeRandom.thread = -1
             ThreadsRE_AccessTimeRandom.nice = -19
             ThreadsRE_AccessTimeRandom.thread = FioSettings.fia_e_Include_Empty.Yes
 
@@ -743,67 +732,65 @@ Public Class PresetBuilder
         ' Mirrors the read tests with write and randwrite. Job names start with wr_ instead of
         ' re_, so both groups can sit in one list without name clashes.
         If Mode = Mode.Write Or Mode = Mode.WriteAndRead Then
-            'soruce: https://www.thewindowsclub.com/how-to-measure-the-performance-reading-writing-of-a-disk-in-windows
-            Dim Fias As New FioSettings
+            'source: https://www.thewindowsclub.com/how-to-measure-the-performance-reading-writing-of-a-disk-in-windows
+            Dim Fias_WR_Seq As New FioSettings
 
-            Dim MainRE_Seq As New FioSettings.fia_s_Main
-            MainRE_Seq.name = "wr_ASSSD_Seq"
-            MainRE_Seq.filename = DriveLetter & "\:\" & MainRE_Seq.name & ".bin"
-            MainRE_Seq.numjobs = 1
+            Dim MainWR_Seq As New FioSettings.fia_s_Main
+            MainWR_Seq.name = "wr_ASSSD_Seq"
+            MainWR_Seq.filename = DriveLetter & "\:\" & MainWR_Seq.name & ".bin"
+            MainWR_Seq.numjobs = 1
 
-            Dim IOTypeRE_Seq As New FioSettings.fia_s_IOType
-            IOTypeRE_Seq.direct = True
-            IOTypeRE_Seq.buffered = False
-            IOTypeRE_Seq.readwrite = FioSettings.fia_e_IOType_readwrite.write
-            IOTypeRE_Seq.fallocate = FioSettings.fia_e_IOType_fallocate.native
-            IOTypeRE_Seq.offset_align = 4096
-            IOTypeRE_Seq.norandommap = FioSettings.fia_e_Include_Empty.Yes
+            Dim IOTypeWR_Seq As New FioSettings.fia_s_IOType
+            IOTypeWR_Seq.direct = True
+            IOTypeWR_Seq.buffered = False
+            IOTypeWR_Seq.readwrite = FioSettings.fia_e_IOType_readwrite.write
+            IOTypeWR_Seq.fallocate = FioSettings.fia_e_IOType_fallocate.native
+            IOTypeWR_Seq.offset_align = 4096
+            IOTypeWR_Seq.norandommap = FioSettings.fia_e_Include_Empty.Yes
 
-            Dim BlockSizeRE_Seq As New FioSettings.fia_s_BlockSize
-            BlockSizeRE_Seq.blocksize = New FioSettings.IntegerLimitedArray({8192 * 1024}, 1)
+            Dim BlockSizeWR_Seq As New FioSettings.fia_s_BlockSize
+            BlockSizeWR_Seq.blocksize = New FioSettings.IntegerLimitedArray({8192 * 1024}, 1)
             'https://learn.microsoft.com/en-us/glossary/released-clusters?source=recommendations.
             'released clusters: The space that is finally not occupied by any contents and can be use by any other programs or files in order to store information.
-            BlockSizeRE_Seq.blockalign = New FioSettings.IntegerLimitedArray({ClusterSizeInBytes}, 1)
+            BlockSizeWR_Seq.blockalign = New FioSettings.IntegerLimitedArray({ClusterSizeInBytes}, 1)
 
-            Dim BuffersAndMemRE_Seq As New FioSettings.fia_s_BuffersAndMem
-            BuffersAndMemRE_Seq.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
-            BuffersAndMemRE_Seq.invalidate = True
-            BuffersAndMemRE_Seq.sync = FioSettings.fia_e_BuffersAndMem_sync.none
+            Dim BuffersAndMemWR_Seq As New FioSettings.fia_s_BuffersAndMem
+            BuffersAndMemWR_Seq.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
+            BuffersAndMemWR_Seq.invalidate = True
+            BuffersAndMemWR_Seq.sync = FioSettings.fia_e_BuffersAndMem_sync.none
 
-            Dim IOSizeRE_Seq As New FioSettings.fia_s_IOSize
-            IOSizeRE_Seq.size = New FioSettings.fia_s_IOSize_size With {
+            Dim IOSizeWR_Seq As New FioSettings.fia_s_IOSize
+            IOSizeWR_Seq.size = New FioSettings.fia_s_IOSize_size With {
                 .valueInt = 1024 * 1024 * 1024
             }
 
 
-            Dim IOEngineRE_Seq As New FioSettings.fia_s_IOEngine
-            IOEngineRE_Seq = Nothing
-            IOEngineRE_Seq.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
+            Dim IOEngineWR_Seq As New FioSettings.fia_s_IOEngine
+            IOEngineWR_Seq.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
-            Dim IODepthRE_Seq As New FioSettings.fia_s_IODepth
-            IODepthRE_Seq.iodepth = 1
-            IODepthRE_Seq.iodepth_batch_submit = 1
-            IODepthRE_Seq.iodepth_batch_complete_min = 1
+            Dim IODepthWR_Seq As New FioSettings.fia_s_IODepth
+            IODepthWR_Seq.iodepth = 1
+            IODepthWR_Seq.iodepth_batch_submit = 1
+            IODepthWR_Seq.iodepth_batch_complete_min = 1
 
-            Dim ThreadsRE_Seq As New FioSettings.fia_s_Threads
-            ThreadsRE_Seq.thread = -1
-            ThreadsRE_Seq.nice = -19
-            ThreadsRE_Seq.thread = FioSettings.fia_e_Include_Empty.Yes
-            ThreadsRE_Seq.cpus_allowed = "1"
+            Dim ThreadsWR_Seq As New FioSettings.fia_s_Threads
+            ThreadsWR_Seq.nice = -19
+            ThreadsWR_Seq.thread = FioSettings.fia_e_Include_Empty.Yes
+            ThreadsWR_Seq.cpus_allowed = "1"
 
-            Fias.Main = MainRE_Seq
-            Fias.IOType = IOTypeRE_Seq
-            Fias.BlockSize = BlockSizeRE_Seq
-            Fias.BuffersAndMem = BuffersAndMemRE_Seq
-            Fias.IOSize = IOSizeRE_Seq
-            Fias.IOEngine = IOEngineRE_Seq
-            Fias.IODepth = IODepthRE_Seq
-            Fias.Threads = ThreadsRE_Seq
+            Fias_WR_Seq.Main = MainWR_Seq
+            Fias_WR_Seq.IOType = IOTypeWR_Seq
+            Fias_WR_Seq.BlockSize = BlockSizeWR_Seq
+            Fias_WR_Seq.BuffersAndMem = BuffersAndMemWR_Seq
+            Fias_WR_Seq.IOSize = IOSizeWR_Seq
+            Fias_WR_Seq.IOEngine = IOEngineWR_Seq
+            Fias_WR_Seq.IODepth = IODepthWR_Seq
+            Fias_WR_Seq.Threads = ThreadsWR_Seq
 
 
-            AllCommands.Add(Fias)
+            AllCommands.Add(Fias_WR_Seq)
             RawCommands.Add(" --unified_rw_reporting=2 " &
-                            IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & MainRE_Seq.filename, "") &
+                            IIf(Not IsNothing(DriveLetter) And DriveLetter <> "", " --filename=" & MainWR_Seq.filename, "") &
                             IIf(RealTime, " --status-interval=1 ", "") &
                             " --name=wr_ASSSD_Seq " &
                             " --direct=1" &
@@ -834,51 +821,49 @@ Public Class PresetBuilder
             MainWR_4K.filename = DriveLetter & "\:\" & MainWR_4K.name & ".fifa"
             MainWR_4K.numjobs = 1
 
-            Dim IOTypeNumberOne As New FioSettings.fia_s_IOType
-            IOTypeNumberOne.direct = True
-            IOTypeNumberOne.buffered = False
-            IOTypeNumberOne.readwrite = FioSettings.fia_e_IOType_readwrite.randwrite
-            IOTypeNumberOne.fallocate = FioSettings.fia_e_IOType_fallocate.native
-            IOTypeNumberOne.offset_align = 4096
-            IOTypeNumberOne.norandommap = FioSettings.fia_e_Include_Empty.Yes
+            Dim IOTypeWR_4K As New FioSettings.fia_s_IOType
+            IOTypeWR_4K.direct = True
+            IOTypeWR_4K.buffered = False
+            IOTypeWR_4K.readwrite = FioSettings.fia_e_IOType_readwrite.randwrite
+            IOTypeWR_4K.fallocate = FioSettings.fia_e_IOType_fallocate.native
+            IOTypeWR_4K.offset_align = 4096
+            IOTypeWR_4K.norandommap = FioSettings.fia_e_Include_Empty.Yes
 
-            Dim BlockSizeNumberOne As New FioSettings.fia_s_BlockSize
-            BlockSizeNumberOne.blocksize = New FioSettings.IntegerLimitedArray({4096}, 1)
-            BlockSizeNumberOne.blockalign = New FioSettings.IntegerLimitedArray({4096}, 1)
+            Dim BlockSizeWR_4K As New FioSettings.fia_s_BlockSize
+            BlockSizeWR_4K.blocksize = New FioSettings.IntegerLimitedArray({4096}, 1)
+            BlockSizeWR_4K.blockalign = New FioSettings.IntegerLimitedArray({4096}, 1)
 
-            Dim BuffersAndMemNumberOne As New FioSettings.fia_s_BuffersAndMem
-            BuffersAndMemNumberOne.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
-            BuffersAndMemNumberOne.invalidate = True
-            BuffersAndMemNumberOne.sync = FioSettings.fia_e_BuffersAndMem_sync.none
+            Dim BuffersAndMemWR_4K As New FioSettings.fia_s_BuffersAndMem
+            BuffersAndMemWR_4K.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
+            BuffersAndMemWR_4K.invalidate = True
+            BuffersAndMemWR_4K.sync = FioSettings.fia_e_BuffersAndMem_sync.none
 
-            Dim IOSizeNumberOne As New FioSettings.fia_s_IOSize
-            IOSizeNumberOne.size = New FioSettings.fia_s_IOSize_size With {
+            Dim IOSizeWR_4K As New FioSettings.fia_s_IOSize
+            IOSizeWR_4K.size = New FioSettings.fia_s_IOSize_size With {
                 .valueInt = 1024 * 1024 * 100
             }
 
 
-            Dim IOEngineNumberOne As New FioSettings.fia_s_IOEngine
-            IOEngineNumberOne = Nothing
-            IOEngineNumberOne.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
+            Dim IOEngineWR_4K As New FioSettings.fia_s_IOEngine
+            IOEngineWR_4K.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
-            Dim IODepthNumberOne As New FioSettings.fia_s_IODepth
-            IODepthNumberOne.iodepth = 1
-            IODepthNumberOne.iodepth_batch_submit = 1
-            IODepthNumberOne.iodepth_batch_complete_min = 1
+            Dim IODepthWR_4K As New FioSettings.fia_s_IODepth
+            IODepthWR_4K.iodepth = 1
+            IODepthWR_4K.iodepth_batch_submit = 1
+            IODepthWR_4K.iodepth_batch_complete_min = 1
 
-            Dim ThreadsNumberOne As New FioSettings.fia_s_Threads
-            ThreadsNumberOne.thread = -1
-            ThreadsNumberOne.nice = -19
-            ThreadsNumberOne.thread = FioSettings.fia_e_Include_Empty.Yes
+            Dim ThreadsWR_4K As New FioSettings.fia_s_Threads
+            ThreadsWR_4K.nice = -19
+            ThreadsWR_4K.thread = FioSettings.fia_e_Include_Empty.Yes
 
             Fias_WR_4K.Main = MainWR_4K
-            Fias_WR_4K.IOType = IOTypeNumberOne
-            Fias_WR_4K.BlockSize = BlockSizeNumberOne
-            Fias_WR_4K.BuffersAndMem = BuffersAndMemNumberOne
-            Fias_WR_4K.IOSize = IOSizeNumberOne
-            Fias_WR_4K.IOEngine = IOEngineNumberOne
-            Fias_WR_4K.IODepth = IODepthNumberOne
-            Fias_WR_4K.Threads = ThreadsNumberOne
+            Fias_WR_4K.IOType = IOTypeWR_4K
+            Fias_WR_4K.BlockSize = BlockSizeWR_4K
+            Fias_WR_4K.BuffersAndMem = BuffersAndMemWR_4K
+            Fias_WR_4K.IOSize = IOSizeWR_4K
+            Fias_WR_4K.IOEngine = IOEngineWR_4K
+            Fias_WR_4K.IODepth = IODepthWR_4K
+            Fias_WR_4K.Threads = ThreadsWR_4K
 
 
             AllCommands.Add(Fias_WR_4K)
@@ -920,10 +905,10 @@ Public Class PresetBuilder
             BlockSizeWR_4K64.blocksize = New FioSettings.IntegerLimitedArray({4096}, 1)
             BlockSizeWR_4K64.blockalign = New FioSettings.IntegerLimitedArray({4096}, 1)
 
-            Dim BuffersAndMemtWR_4K64 As New FioSettings.fia_s_BuffersAndMem
-            BuffersAndMemtWR_4K64.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
-            BuffersAndMemtWR_4K64.invalidate = True
-            BuffersAndMemtWR_4K64.sync = FioSettings.fia_e_BuffersAndMem_sync.none
+            Dim BuffersAndMemWR_4K64 As New FioSettings.fia_s_BuffersAndMem
+            BuffersAndMemWR_4K64.refill_buffers = FioSettings.fia_e_Include_Empty.Yes
+            BuffersAndMemWR_4K64.invalidate = True
+            BuffersAndMemWR_4K64.sync = FioSettings.fia_e_BuffersAndMem_sync.none
 
             Dim IOSizeWR_4K64 As New FioSettings.fia_s_IOSize
             IOSizeWR_4K64.size = New FioSettings.fia_s_IOSize_size With {
@@ -934,7 +919,6 @@ Public Class PresetBuilder
             }
 
             Dim IOEngineWR_4K64 As New FioSettings.fia_s_IOEngine
-            IOEngineWR_4K64 = Nothing
             IOEngineWR_4K64.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
             Dim IODepthWR_4K64 As New FioSettings.fia_s_IODepth
@@ -943,7 +927,6 @@ Public Class PresetBuilder
             IODepthWR_4K64.iodepth_batch_complete_min = 1
 
             Dim ThreadsWR_4K64 As New FioSettings.fia_s_Threads
-            ThreadsWR_4K64.thread = -1
             ThreadsWR_4K64.nice = -19
             ThreadsWR_4K64.thread = 16
 
@@ -951,7 +934,7 @@ Public Class PresetBuilder
             Fias_WR_4K64.Main = MainWR_4K64
             Fias_WR_4K64.IOType = IOTypeWR_4K64
             Fias_WR_4K64.BlockSize = BlockSizeWR_4K64
-            Fias_WR_4K64.BuffersAndMem = BuffersAndMemtWR_4K64
+            Fias_WR_4K64.BuffersAndMem = BuffersAndMemWR_4K64
             Fias_WR_4K64.IOSize = IOSizeWR_4K64
             Fias_WR_4K64.IOEngine = IOEngineWR_4K64
             Fias_WR_4K64.IODepth = IODepthWR_4K64
@@ -1009,7 +992,6 @@ Public Class PresetBuilder
             }
 
             Dim IOEngineWR_AccessTimeRandom As New FioSettings.fia_s_IOEngine
-            IOEngineWR_AccessTimeRandom = Nothing
             IOEngineWR_AccessTimeRandom.ioengine = FioSettings.fia_e_IOEngine_ioengine.windowsaio
 
             Dim IODepthWR_AccessTimeRandom As New FioSettings.fia_s_IODepth
@@ -1018,7 +1000,6 @@ Public Class PresetBuilder
             IODepthWR_AccessTimeRandom.iodepth_batch_complete_min = 1
 
             Dim ThreadsWR_AccessTimeRandom As New FioSettings.fia_s_Threads
-            ThreadsWR_AccessTimeRandom.thread = -1
             ThreadsWR_AccessTimeRandom.nice = -19
             ThreadsWR_AccessTimeRandom.thread = FioSettings.fia_e_Include_Empty.Yes
 
@@ -1113,45 +1094,45 @@ Public Class PresetBuilder
     Public Shared Function CommandToPreset(CommandLineString As String) As FioSettings
 
         Dim Fias As New FioSettings
-        Dim MainNumberOne As New FioSettings.fia_s_Main
+        Dim Main As New FioSettings.fia_s_Main
         Dim Name As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("description", CommandLineString)
-        If Not IsNothing(Name.ParamValue) Then MainNumberOne.description = Name.ParamValue
+        If Not IsNothing(Name.ParamValue) Then Main.description = Name.ParamValue
         ' Each lookup is given the RemainingCommandLine of the one before it, so the calls form a
         ' chain. A new option must take the previous result's RemainingCommandLine and pass its
         ' own on to the next call.
         Dim FileName As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("filename", Name.RemainingCommandLine)
-        If Not IsNothing(FileName.ParamValue) Then MainNumberOne.filename = FileName.ParamValue
+        If Not IsNothing(FileName.ParamValue) Then Main.filename = FileName.ParamValue
         Dim Loops As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("loops", FileName.RemainingCommandLine)
-        If Not IsNothing(Loops.ParamValue) Then MainNumberOne.loops = Loops.ParamValue
+        If Not IsNothing(Loops.ParamValue) Then Main.loops = Loops.ParamValue
         ' Name is reused here. It first held the description lookup and from now on holds --name,
         ' whose RemainingCommandLine feeds the numjobs lookup.
         Name = CommandRecord.GetParamValue("name", Loops.RemainingCommandLine)
-        MainNumberOne.name = Name.ParamValue
+        Main.name = Name.ParamValue
         Dim Numjobs As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("numjobs", Name.RemainingCommandLine)
-        MainNumberOne.numjobs = Numjobs.ParamValue
-        Fias.Main = MainNumberOne
+        Main.numjobs = Numjobs.ParamValue
+        Fias.Main = Main
 
-        Dim IOTypeNumberOne As New FioSettings.fia_s_IOType
+        Dim IOType As New FioSettings.fia_s_IOType
         Dim direct As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("direct", Numjobs.RemainingCommandLine)
-        If Not IsNothing(direct.ParamValue) Then IOTypeNumberOne.direct = direct.ParamValue
+        If Not IsNothing(direct.ParamValue) Then IOType.direct = direct.ParamValue
         Dim buffered As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("buffered", direct.RemainingCommandLine)
         ' buffered defaults to True when absent; only the value 0 turns it off.
         If IsNothing(buffered.ParamValue) Then
-            IOTypeNumberOne.buffered = True
+            IOType.buffered = True
         Else
-            If buffered.ParamValue = 0 Then IOTypeNumberOne.buffered = False Else IOTypeNumberOne.buffered = True
+            If buffered.ParamValue = 0 Then IOType.buffered = False Else IOType.buffered = True
         End If
         Dim readwrite As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("readwrite", buffered.RemainingCommandLine)
         ' An unknown name is stored as -1 rather than raising an error. FillPreset keeps an entry
         ' only when readwrite is read, randread, write, randwrite, rw or randrw.
-        If Not IsNothing(readwrite.ParamValue) Then IOTypeNumberOne.readwrite = GetEnumIntegerValue(System.Enum.GetNames(GetType(FioSettings.fia_e_IOType_readwrite)), readwrite.ParamValue)
+        If Not IsNothing(readwrite.ParamValue) Then IOType.readwrite = GetEnumIntegerValue(System.Enum.GetNames(GetType(FioSettings.fia_e_IOType_readwrite)), readwrite.ParamValue)
         Dim allrandrepeat As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("allrandrepeat", readwrite.RemainingCommandLine)
-        If Not IsNothing(allrandrepeat.ParamValue) Then IOTypeNumberOne.allrandrepeat = allrandrepeat.ParamValue
+        If Not IsNothing(allrandrepeat.ParamValue) Then IOType.allrandrepeat = allrandrepeat.ParamValue
         Dim end_fsync As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("end_fsync", allrandrepeat.RemainingCommandLine)
-        If Not IsNothing(end_fsync.ParamValue) Then IOTypeNumberOne.end_fsync = end_fsync.ParamValue
+        If Not IsNothing(end_fsync.ParamValue) Then IOType.end_fsync = end_fsync.ParamValue
         Dim fallocate As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("fallocate", end_fsync.RemainingCommandLine)
-        If Not IsNothing(fallocate.ParamValue) Then IOTypeNumberOne.fallocate = GetEnumIntegerValue(System.Enum.GetNames(GetType(FioSettings.fia_e_IOType_fallocate)), fallocate.ParamValue)
-        Fias.IOType = IOTypeNumberOne
+        If Not IsNothing(fallocate.ParamValue) Then IOType.fallocate = GetEnumIntegerValue(System.Enum.GetNames(GetType(FioSettings.fia_e_IOType_fallocate)), fallocate.ParamValue)
+        Fias.IOType = IOType
 
         Dim BlockSize As New FioSettings.fia_s_BlockSize
         Dim blocksizeParam As CommandRecord.pre_c_LineValue = CommandRecord.GetParamValue("blocksize", fallocate.RemainingCommandLine)
@@ -1178,13 +1159,11 @@ Public Class PresetBuilder
             ' IndexOutOfRangeException.
             Dim Entries(Parts.Split(":").Count - 1) As FioSettings.BlockSizeSplitGroup.BsSplitEntry
             For C = 0 To Parts.Split(":").Count - 1
-                Dim JustOne As String = blocksizeParam.ParamValue.ToString.Split(":")(C)
-                Dim Rest() As String = JustOne.Split("/")
-                Dim NW = New FioSettings.BlockSizeSplitGroup.BsSplitEntry(Rest(0), Rest(1))
-                Entries(C) = NW
+                Dim EntryText As String = blocksizeParam.ParamValue.ToString.Split(":")(C)
+                Dim SizeAndPercentage() As String = EntryText.Split("/")
+                Entries(C) = New FioSettings.BlockSizeSplitGroup.BsSplitEntry(SizeAndPercentage(0), SizeAndPercentage(1))
             Next
-            Dim an As New FioSettings.BlockSizeSplitGroup(Entries)
-            BlockSize.bssplit = an
+            BlockSize.bssplit = New FioSettings.BlockSizeSplitGroup(Entries)
         End If
         blocksizeParam = CommandRecord.GetParamValue("blocksize_unaligned", blocksizeParam.RemainingCommandLine)
         ' Flag options carry no value, so ArgumentExist is tested instead of ParamValue.
@@ -1479,7 +1458,7 @@ Public Class PresetBuilder
         ' This check comes after the whole string has been parsed, so a conversion error on an
         ' earlier option throws before this message can appear. FillPreset also uses the job name
         ' to build the --filename value.
-        If MainNumberOne.name = "" Or IsNothing(MainNumberOne.name) Then
+        If Main.name = "" Or IsNothing(Main.name) Then
             MsgBox("Param name is mandatory and has not been found, preset is custom with required key (invalid).")
             Return Nothing
         End If

@@ -25,7 +25,7 @@ Public Class ProductRelease
 
 #Region "properties"
 
-    Public Property Product As Profile2
+    Public Property Product As Profile
     Public Property Id2 As Int16
     Public Property dba_enu_prs_Name As String
     Public Property dba_enu_prs_Created_UTC As Date
@@ -37,7 +37,7 @@ Public Class ProductRelease
 #Region "constructors"
 
     Sub New(
-           ByVal dba_enu_pro As Profile2,
+           ByVal dba_enu_pro As Profile,
            ByVal dba_enu_prs_ID_ As Int16,
            ByVal dba_enu_prs_Name_ As String,
            ByVal dba_enu_prs_Created_UTC_ As Date,

@@ -32,12 +32,12 @@ Public Class CMD
             ' No "=" follows, so this is a bare flag and ParamValue stays Nothing.
             If startpos < 0 Then
                 ' Only the whole flag counts, not a longer switch that begins with its name.
-                Dim s As Integer = Result.CommandLine.IndexOf("--" & Param & " ")
-                If s >= 0 Then
-                    Dim e As Integer = Result.CommandLine.IndexOf(" ", s)
-                    Dim sx As String = Result.CommandLine.Substring(s, e - s)
+                Dim flagpos As Integer = Result.CommandLine.IndexOf("--" & Param & " ")
+                If flagpos >= 0 Then
+                    Dim flagend As Integer = Result.CommandLine.IndexOf(" ", flagpos)
+                    Dim FlagStr As String = Result.CommandLine.Substring(flagpos, flagend - flagpos)
                     ' Replace removes every copy of the whole flag and keeps the space after it.
-                    Result.RemainingCommandLine = Result.CommandLine.Replace(sx & " ", " ")
+                    Result.RemainingCommandLine = Result.CommandLine.Replace(FlagStr & " ", " ")
                     Result.ArgumentExist = True
                     Return Result
                 End If

@@ -1,9 +1,9 @@
 Namespace dba
     ''' <summary>
-    ''' Adds no members of its own; everything comes from DataAccess.Profile2.
+    ''' Adds no members of its own; everything comes from DataAccess.Profile.
     ''' </summary>
     Public Class database
-        Inherits DataAccess.Profile2
+        Inherits DataAccess.Profile
 
     End Class
 End Namespace

@@ -1,6 +1,6 @@
 Option Strict On
 Namespace DataAccess
-Public Class Profile2
+Public Class Profile
     Inherits NamedEntity
     Public Enum pro_e_Profiles
         General = 0
@@ -23,7 +23,7 @@ Public Class Profile2
         ' The name is the enum member text, with underscores kept, e.g.
         ' "Maximum_Theoretical_Speed". An undefined value such as 11 gives Nothing. Created_UTC is
         ' left at its default.
-        dba_enu_pro_Name = System.Enum.GetName(GetType(Profile2.pro_e_Profiles), dba_enu_pro_ID_)
+        dba_enu_pro_Name = System.Enum.GetName(GetType(Profile.pro_e_Profiles), dba_enu_pro_ID_)
     End Sub
     Public Sub New()
 

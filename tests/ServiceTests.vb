@@ -17,7 +17,7 @@ Public Class ServiceTests
         Dim ctor = GetType(DiskRecord).GetConstructors()(0)
         Dim args = ctor.GetParameters().Select(Function(p) If(p.ParameterType Is GetType(String), If(p.Name.Contains("Temperature"), temperature, ""), If(p.ParameterType.IsValueType, Activator.CreateInstance(p.ParameterType), Nothing))).ToArray()
         Dim r = DirectCast(ctor.Invoke(args), DiskRecord)
-        r.DiskId = diskId
+        r.dba_dbd_ID = diskId
         r.dba_dbd_env_ID = 7
         r.dba_dbd_env_osm_com_dui_Size = 512
         r.dba_dbd_env_osm_com_dui_bes_prs_cre_Ars_Bandwidth_KB = bandwidthKB
@@ -114,8 +114,8 @@ Public Class AccountTests
         Dim other As BuildInfo = Build(1, "SER-J21-B", "Windows 11", 100)
         Assert.Equal(first.dba_dbd_env_ID, again.dba_dbd_env_ID)
         Assert.NotEqual(first.dba_dbd_env_ID, other.dba_dbd_env_ID)
-        Assert.Equal(first.ItemId, again.ItemId)
-        Assert.NotEqual(first.ItemId, other.ItemId)
+        Assert.Equal(first.OsId, again.OsId)
+        Assert.NotEqual(first.OsId, other.OsId)
         Assert.Equal(101, again.BuildId)
         Assert.Equal("22H2", again.BuildFeatureId)
         Assert.Equal(19045L, again.OsComponentId)
@@ -124,6 +124,6 @@ Public Class AccountTests
 
         Dim anonymous As BuildInfo = Build(3, "SER-J21", "Windows 10", 100)
         Assert.Equal(3, anonymous.dba_dbd_ID)
-        Assert.Equal(first.ItemId, anonymous.ItemId)
+        Assert.Equal(first.OsId, anonymous.OsId)
     End Sub
 End Class

@@ -34,10 +34,10 @@ Public Class BenchmarkCollection
             ' Arguments are passed by position, so their order must match the service method's
             ' parameter list exactly.
             Success = New Global.Core.api.dba.dbd.env.osm.com.dui.bes.prs.cre.ars.api_dba_dbd_env_osm_com_dui_bes_prs_cre_ars().dba_dbd_env_osm_com_dui_bes_prs_cre_ars_IOUAIB(
-                Me.Item(0).DiskId,
+                Me.Item(0).dba_dbd_ID,
                 Me.Item(0).dba_dbd_env_ID,
-Me.Item(0).OperatingSystemId,
-Me.Item(0).OperatingSystemComponentId,
+Me.Item(0).OsId,
+Me.Item(0).OsComponentId,
 Me.Item(0).dba_dbd_env_osm_com_dui_Version,
 Me.Item(0).dba_dbd_env_osm_com_dui_Size,
 Me.Item(0).dba_dbd_env_osm_com_dui_StorageDeviceIdOffset,
@@ -116,7 +116,7 @@ Me.Item(0).dba_dbd_env_osm_com_dui_bes_Win32DiskPartitions,
 Me.Item(0).dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYWriteCacheEnable,
 Me.Item(0).dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYUserDefinedPowerProtection,
 Me.Item(0).dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYNVCacheEnabled,
-Me.Item(0).PadId,
+Me.Item(0).dba_enu_pad_ID,
 Me.Item(0).dba_enu_pad_AdapterId,
 Me.Item(0).dba_dbd_env_osm_com_dui_bes_padHealthStatus,
 Me.Item(0).dba_dbd_env_osm_com_dui_bes_padCommandProtocol,
@@ -134,8 +134,8 @@ Me.Item(0).dba_dbd_env_osm_com_dui_bes_dsdSMARTOperationalStatus)
         ' An insert the service refused ends here too, before any volume is sent.
         If Not Success Then Return "Some Error occurred generating the website"
         ' The index starts at -1 so the first volume is sent as 0. It is the volume's position in
-        ' dsd_LogicalVolumes, and together with DiskId and the env ID it identifies the volume the
-        ' partitions refer to.
+        ' dsd_LogicalVolumes, and together with dba_dbd_ID and the env ID it identifies the volume
+        ' the partitions refer to.
         Dim i As Integer = -1
         ' This loop and the final lookup run outside the Try, so their exceptions reach the caller
         ' instead of becoming the error message.
@@ -143,7 +143,7 @@ Me.Item(0).dba_dbd_env_osm_com_dui_bes_dsdSMARTOperationalStatus)
             i = i + 1
             ' A volume's partitions are uploaded only when its insert returns True.
             If New Global.Core.api.dba.dbd.env.osm.com.dui.bes.api_dba_dbd_env_osm_com_dui_bes().dba_dbd_env_osm_com_dui_bes_vol_I(
-            Me.Item(0).DiskId,
+            Me.Item(0).dba_dbd_ID,
             Me.Item(0).dba_dbd_env_ID,
            i,
                     LogicalVolume.VolumeGUID,
@@ -157,7 +157,7 @@ Me.Item(0).dba_dbd_env_osm_com_dui_bes_dsdSMARTOperationalStatus)
                     j = j + 1
                     ' A False result here does not stop the remaining partitions from being sent.
                     If New Global.Core.api.dba.dbd.env.osm.com.dui.bes.api_dba_dbd_env_osm_com_dui_bes().dba_dbd_env_osm_com_dui_bes_vol_par_I(
-                    Me.Item(0).DiskId,
+                    Me.Item(0).dba_dbd_ID,
                     Me.Item(0).dba_dbd_env_ID,
                    i,
                    j,
@@ -175,10 +175,10 @@ Me.Item(0).dba_dbd_env_osm_com_dui_bes_dsdSMARTOperationalStatus)
         ' The result page is fetched with the same nine identifying fields sent first in the main
         ' upload, so these must stay in step with it.
         Dim ShowWeb = New Global.Core.api.dba.dbd.env.osm.com.dui.bes.api_dba_dbd_env_osm_com_dui_bes().dba_dbd_env_osm_com_dui_bes_GetLastByDUI(
-                    Me.Item(0).DiskId,
+                    Me.Item(0).dba_dbd_ID,
                     Me.Item(0).dba_dbd_env_ID,
-                    Me.Item(0).OperatingSystemId,
-                    Me.Item(0).OperatingSystemComponentId,
+                    Me.Item(0).OsId,
+                    Me.Item(0).OsComponentId,
                     Me.Item(0).dba_dbd_env_osm_com_dui_Version,
                     Me.Item(0).dba_dbd_env_osm_com_dui_Size,
                     Me.Item(0).dba_dbd_env_osm_com_dui_StorageDeviceIdOffset,

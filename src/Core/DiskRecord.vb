@@ -7,15 +7,15 @@ Namespace Core
 Public Class DiskRecord
   Inherits RecordBase
   'Properties
-  Public Property DiskId As Integer
+  Public Property dba_dbd_ID As Integer
   Public Property dba_dbd_env_ID As Integer
   ''' <summary>
   ''' Several readable names are filled from differently named arguments: dba_dbd_ID_,
   ''' dba_enu_osm_ID_, dba_enu_osm_com_ID_, dba_enu_pdt_ID_, dba_enu_dvt_ID_, dba_enu_pfo_ID_ and
   ''' dba_enu_pad_Id_. Searching for one spelling will miss the other.
   ''' </summary>
-  Public Property OperatingSystemId As Byte
-  Public Property OperatingSystemComponentId As Long
+  Public Property OsId As Byte
+  Public Property OsComponentId As Long
   Public Property dba_dbd_env_osm_com_dui_Version As Long
   Public Property dba_dbd_env_osm_com_dui_Size As Long
   ''' <summary>
@@ -130,7 +130,7 @@ Public Class DiskRecord
   Public Property dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYWriteCacheEnable As Byte
   Public Property dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYUserDefinedPowerProtection As Boolean
   Public Property dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYNVCacheEnabled As Boolean
-  Public Property PadId As Integer
+  Public Property dba_enu_pad_ID As Integer
   Public Property dba_enu_pad_AdapterId As Integer
   Public Property dba_dbd_env_osm_com_dui_bes_padHealthStatus As Byte
   Public Property dba_dbd_env_osm_com_dui_bes_padCommandProtocol As Byte
@@ -254,10 +254,10 @@ Public Class DiskRecord
           )
     ' Each argument is assigned to its property with no validation. The only conversion is the
     ' temperature CShort.
-    Me.DiskId = dba_dbd_ID_
+    Me.dba_dbd_ID = dba_dbd_ID_
     Me.dba_dbd_env_ID = dba_dbd_env_ID_
-    Me.OperatingSystemId = dba_enu_osm_ID_
-    Me.OperatingSystemComponentId = dba_enu_osm_com_ID_
+    Me.OsId = dba_enu_osm_ID_
+    Me.OsComponentId = dba_enu_osm_com_ID_
     Me.dba_dbd_env_osm_com_dui_Version = dba_dbd_env_osm_com_dui_Version_
     Me.dba_dbd_env_osm_com_dui_Size = dba_dbd_env_osm_com_dui_Size_
     Me.dba_dbd_env_osm_com_dui_StorageDeviceIdOffset = dba_dbd_env_osm_com_dui_StorageDeviceIdOffset_
@@ -342,7 +342,7 @@ Public Class DiskRecord
     Me.dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYWriteCacheEnable = dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYWriteCacheEnable_
     Me.dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYUserDefinedPowerProtection = dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYUserDefinedPowerProtection_
     Me.dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYNVCacheEnabled = dba_dbd_env_osm_com_dui_bes_STORAGEWRITECACHEPROPERTYNVCacheEnabled_
-    Me.PadId = dba_enu_pad_Id_
+    Me.dba_enu_pad_ID = dba_enu_pad_Id_
     Me.dba_enu_pad_AdapterId = dba_enu_pad_AdapterId_
     Me.dba_dbd_env_osm_com_dui_bes_padHealthStatus = dba_dbd_env_osm_com_dui_bes_padHealthStatus_
     Me.dba_dbd_env_osm_com_dui_bes_padCommandProtocol = dba_dbd_env_osm_com_dui_bes_padCommandProtocol_

@@ -31,7 +31,7 @@ Namespace DataAccess
 
             Me.dba_dbd_ID = dba_dbd_ID_
             Me.dba_dbd_env_ID = dba_dbd_env_ID_
-            Me.ItemId = dba_enu_osm_ID_
+            Me.OsId = dba_enu_osm_ID_
             Me.OsComponentId = dba_enu_osm_com_ID_
             Me.BuildId = dba_enu_osm_com_bui_ID_
             Me.BuildFeatureId = dba_enu_osm_com_bui_feu_ID_
@@ -108,7 +108,7 @@ Namespace DataAccess
             Me.dba_dbd_env_ID = CInt(dtr.Item("dba.dbd.env.ID"))
             ' CByte throws OverflowException for values above 255. The same applies to
             ' MemoryTypeId and both RAM module counts.
-            Me.ItemId = CByte(dtr.Item("dba.enu.osm.ID"))
+            Me.OsId = CByte(dtr.Item("dba.enu.osm.ID"))
             Me.OsComponentId = CLng(dtr.Item("dba.enu.osm.com.ID"))
             Me.BuildId = CInt(dtr.Item("dba.enu.osm.com.bui.ID"))
             Me.BuildFeatureId = CStr(dtr.Item("dba.enu.osm.com.bui.feu.ID"))
@@ -121,7 +121,7 @@ Namespace DataAccess
             Me.dba_dbd_env_Modified = CDate(dtr.Item("dba.dbd.env.Modified"))
             Me.dba_enu_cpu_sct_ID = CShort(dtr.Item("dba.enu.cpu.sct.ID"))
             Me.dba_enu_cpu_sct_cpm_ID = CInt(dtr.Item("dba.enu.cpu.sct.cpm.ID"))
-            Me.ChipsetId = CInt(dtr.Item("dba.enu.chp.mob.ID"))
+            Me.MotherboardId = CInt(dtr.Item("dba.enu.chp.mob.ID"))
             Me.dba_enu_ifc_gpu_ID = CShort(dtr.Item("dba.enu.ifc.gpu.ID"))
             Me.MemoryTypeId = CByte(dtr.Item("dba.enu.met.ID"))
 

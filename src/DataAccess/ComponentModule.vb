@@ -1,11 +1,11 @@
 Namespace DataAccess
-Public Class ComponentModule : Inherits Section
+Public Class ComponentModule : Inherits CpuSocket
     Public Property dba_enu_cpu_sct_cpm_ID As Integer
     Public Property dba_enu_cpu_sct_cpm_Name As String
     ''' <summary>
-    ''' A plain Short key, unlike the Branch object on Chapter.
+    ''' A plain Short key, unlike the Brand object on Chipset.
     ''' </summary>
-    Public Property BranchId As Short
+    Public Property BrandId As Short
     ''' <summary>
     ''' Boolean, while the 32- and 64-bit counterparts are Integer.
     ''' </summary>
@@ -20,7 +20,7 @@ Public Class ComponentModule : Inherits Section
         dba_enu_cpu_sct_ID = dba_enu_cpu_sct_ID_
         dba_enu_cpu_sct_cpm_ID = dba_enu_cpu_sct_cpm_ID_
         dba_enu_cpu_sct_cpm_Name = dba_enu_cpu_sct_cpm_Name_
-        BranchId = dba_enu_bra_ID_
+        BrandId = dba_enu_bra_ID_
         dba_enu_cpu_sct_cpm_s16b = dba_enu_cpu_sct_cpm_s16b_
         dba_enu_cpu_sct_cpm_s32b = dba_enu_cpu_sct_cpm_s32b_
         dba_enu_cpu_sct_cpm_s64b = dba_enu_cpu_sct_cpm_s64b_

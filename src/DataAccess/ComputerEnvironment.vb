@@ -12,7 +12,7 @@ Namespace DataAccess
     Public Property dba_dbd_env_Modified As DateTime
     Public Property dba_enu_cpu_sct_ID As Short
     Public Property dba_enu_cpu_sct_cpm_ID As Int32
-    Public Property ChipsetId As Int32
+    Public Property MotherboardId As Int32
     Public Property dba_enu_ifc_gpu_ID As Short
     Public Property MemoryTypeId As Byte
     Public Property dba_dbd_env_ram_totalKB As Int64
@@ -54,9 +54,9 @@ Namespace DataAccess
       Me.dba_dbd_env_Modified = dba_dbd_env_Modified_
       Me.dba_enu_cpu_sct_ID = dba_enu_cpu_sct_ID_
       Me.dba_enu_cpu_sct_cpm_ID = dba_enu_cpu_sct_cpm_ID_
-      ' The chipset parameter dba_enu_chp_mob_ID_ and the memory type parameter dba_enu_met_ID_
+      ' The motherboard parameter dba_enu_chp_mob_ID_ and the memory type parameter dba_enu_met_ID_
       ' fill renamed properties. Callers must keep the positional order.
-      Me.ChipsetId = dba_enu_chp_mob_ID_
+      Me.MotherboardId = dba_enu_chp_mob_ID_
       Me.dba_enu_ifc_gpu_ID = dba_enu_ifc_gpu_ID_
       Me.MemoryTypeId = dba_enu_met_ID_
       Me.dba_dbd_env_ram_totalKB = dba_dbd_env_ram_totalKB_

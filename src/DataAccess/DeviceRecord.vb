@@ -22,7 +22,7 @@ Public Class DeviceRecord : Inherits OsComponent
         ' These four members are inherited, not declared in DeviceRecord.
         dba_dbd_ID = dba_dbd_ID_
         dba_dbd_env_ID = dba_dbd_env_ID_
-        ItemId = dba_enu_osm_ID_
+        OsId = dba_enu_osm_ID_
         OsComponentId = dba_enu_osm_com_ID_
         dba_dbd_env_osm_com_dui_Version = dba_dbd_env_osm_com_dui_Version_
         dba_dbd_env_osm_com_dui_Size = dba_dbd_env_osm_com_dui_Size_

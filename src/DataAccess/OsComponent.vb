@@ -1,6 +1,6 @@
 Namespace DataAccess
   ''' <summary>
-  ''' Links a machine environment to an OS component. ItemId and both dbd ids are inherited from
+  ''' Links a machine environment to an OS component. OsId and both dbd ids are inherited from
   ''' Snapshot's chain.
   ''' </summary>
   Public Class OsComponent
@@ -15,7 +15,7 @@ Namespace DataAccess
                    dba_dbd_env_osm_com_Created_ As DateTime)
       Me.dba_dbd_ID = dba_dbd_ID_
       Me.dba_dbd_env_ID = dba_dbd_env_ID_
-      Me.ItemId = dba_enu_osm_ID_
+      Me.OsId = dba_enu_osm_ID_
       Me.OsComponentId = dba_enu_osm_com_ID_
       Me.dba_dbd_env_osm_com_Created = dba_dbd_env_osm_com_Created_
     End Sub

@@ -26,7 +26,7 @@ Public Class ProductRelease
 #Region "properties"
 
     Public Property Product As Profile
-    Public Property Id2 As Int16
+    Public Property ReleaseId As Int16
     Public Property dba_enu_prs_Name As String
     Public Property dba_enu_prs_Created_UTC As Date
     Public Property dba_dbd_VMajor As Byte
@@ -45,7 +45,7 @@ Public Class ProductRelease
            ByVal dba_dbd_VMinor_ As Byte)
 
         Me.Product = dba_enu_pro
-        Me.Id2 = dba_enu_prs_ID_
+        Me.ReleaseId = dba_enu_prs_ID_
         Me.dba_enu_prs_Name = dba_enu_prs_Name_
         Me.dba_enu_prs_Created_UTC = dba_enu_prs_Created_UTC_
         Me.dba_dbd_VMajor = dba_dbd_VMajor_

@@ -5,7 +5,7 @@ Public Class enu_ifc_gpu
 
     Public Property dba_enu_ifc_gpu_Name As String
 
-    Public Property BraId As Short
+    Public Property BrandId As Short
 
     Public Property dba_enu_ifc_gpu_ram_totalKB As Long
 
@@ -19,7 +19,7 @@ Public Class enu_ifc_gpu
         dba_enu_ifc_gpu_ID = dba_enu_ifc_gpu_ID_
         dba_enu_ifc_gpu_Name = dba_enu_ifc_gpu_Name_
 
-        BraId = dba_enu_bra_ID_
+        BrandId = dba_enu_bra_ID_
 
         dba_enu_ifc_gpu_ram_totalKB = dba_enu_ifc_gpu_ram_totalKB_
     End Sub

@@ -9,7 +9,7 @@ Public Class enu_prs_cmd
     ''' </summary>
     Sub New(ByVal dba_enu_prs As ProductRelease, ByVal dba_enu_prs_cmd_ID_ As Short)
         MyBase.Product = dba_enu_prs.Product
-        Id2 = dba_enu_prs.Id2
+        ReleaseId = dba_enu_prs.ReleaseId
         dba_enu_prs_Name = dba_enu_prs.dba_enu_prs_Name
         dba_enu_prs_Created_UTC = dba_enu_prs.dba_enu_prs_Created_UTC
         dba_dbd_VMajor = dba_enu_prs.dba_dbd_VMajor

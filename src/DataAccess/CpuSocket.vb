@@ -1,5 +1,5 @@
 Namespace DataAccess
-Public Class Section : Inherits Processor
+Public Class CpuSocket : Inherits Processor
     Public Property dba_enu_cpu_sct_ID As Short
     Public Property dba_enu_cpu_sct_Name As String
 

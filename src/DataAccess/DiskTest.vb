@@ -18,7 +18,7 @@ Public Class DiskTest
                    dba_dbd_env_osm_com_dui_ As DeviceRecord, dba_dbd_env_osm_com_dui_bes_ As DiskInfo, dba_dbd_env_osm_com_dui_bes_prs_ As ProductRelease)
         dba_dbd_ID = dba_dbd_ID_
         dba_dbd_env_ID = dba_dbd_env_ID_
-        ItemId = dba_enu_osm_ID_
+        OsId = dba_enu_osm_ID_
         OsComponentId = dba_enu_osm_com_ID_
         dba_dbd_env_osm_com_dui = dba_dbd_env_osm_com_dui_
         dba_dbd_env_osm_com_dui_bes = dba_dbd_env_osm_com_dui_bes_

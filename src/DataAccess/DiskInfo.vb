@@ -27,7 +27,7 @@ Public Class DiskInfo
     ''' <summary>
     ''' Filled from the dba_enu_pfo_ID_ constructor argument.
     ''' </summary>
-    Public Property FormatId() As Byte
+    Public Property PartitionFormatId() As Byte
     Public Property dba_dbd_env_osm_com_dui_bes_dsdIsNTFS() As Boolean
     Public Property dba_dbd_env_osm_com_dui_bes_dsdIsRAW() As Boolean
     Public Property dba_dbd_env_osm_com_dui_bes_dsdPhysicalDriveIndex() As Short
@@ -54,9 +54,9 @@ Public Class DiskInfo
         ' negative size is stored as given.
         dba_dbd_ID = dba_dbd_ID_
         dba_dbd_env_ID = dba_dbd_env_ID_
-        ' The dba_enu_osm_ID_ argument goes to ItemId and dba_enu_osm_com_ID_ goes to
+        ' The dba_enu_osm_ID_ argument goes to OsId and dba_enu_osm_com_ID_ goes to
         ' OsComponentId.
-        ItemId = dba_enu_osm_ID_
+        OsId = dba_enu_osm_ID_
         OsComponentId = dba_enu_osm_com_ID_
         dba_dbd_env_osm_com_dui_ID = dba_dbd_env_osm_com_dui_ID_
         dba_dbd_env_osm_com_dui_bes_ID = dba_dbd_env_osm_com_dui_bes_ID_
@@ -65,7 +65,7 @@ Public Class DiskInfo
         dba_dbd_env_osm_com_dui_bes_dsdFreeSize = dba_dbd_env_osm_com_dui_bes_dsdFreeSize_
         dba_dbd_env_osm_com_dui_bes_dsdHiddenSize = dba_dbd_env_osm_com_dui_bes_dsdHiddenSize_
         dba_dbd_env_osm_com_dui_bes_dsdIsMainOsDevice = dba_dbd_env_osm_com_dui_bes_dsdIsMainOsDevice_
-        FormatId = dba_enu_pfo_ID_
+        PartitionFormatId = dba_enu_pfo_ID_
         dba_dbd_env_osm_com_dui_bes_dsdIsNTFS = dba_dbd_env_osm_com_dui_bes_dsdIsNTFS_
         dba_dbd_env_osm_com_dui_bes_dsdIsRAW = dba_dbd_env_osm_com_dui_bes_dsdIsRAW_
         dba_dbd_env_osm_com_dui_bes_dsdPhysicalDriveIndex = dba_dbd_env_osm_com_dui_bes_dsdPhysicalDriveIndex_

@@ -1,7 +1,7 @@
 Namespace DataAccess
-Public Class Branch : Inherits NamedEntity
+Public Class Brand : Inherits NamedEntity
 
-    Public Property BranchId As Short
+    Public Property BrandId As Short
     Public Property dba_enu_bra_Name As String
     Public Property dba_enu_bra_ShortName As String
 
@@ -9,7 +9,7 @@ Public Class Branch : Inherits NamedEntity
     ''' There is no parameterless constructor, so a subclass must call this one explicitly.
     ''' </summary>
     Public Sub New(dba_enu_bra_ID_ As Short, dba_enu_bra_Name_ As String, dba_enu_bra_ShortName_ As String)
-        BranchId = dba_enu_bra_ID_
+        BrandId = dba_enu_bra_ID_
         dba_enu_bra_Name = dba_enu_bra_Name_
         dba_enu_bra_ShortName = dba_enu_bra_ShortName_
     End Sub

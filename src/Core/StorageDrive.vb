@@ -110,7 +110,7 @@ Public Class StorageDrive
     ''' Open a device "drive Letter:" for device-level access (CreateFile). Returns
     ''' INVALID_HANDLE_VALUE (-1) on failure. Caller is responsible for CloseHandle.
     ''' </summary>
-    Protected Declare Unicode Function SDD_CreateFile Lib "kernel32.dll" Alias "CreateFileW" (ByVal lpFileName As String, ByVal dwDesiredAccess As UInteger, ByVal dwShareMode As UInteger,
+    Protected Declare Unicode Function CreateFile Lib "kernel32.dll" Alias "CreateFileW" (ByVal lpFileName As String, ByVal dwDesiredAccess As UInteger, ByVal dwShareMode As UInteger,
                                                                                     ByVal lpSecurityAttributes As IntPtr, ByVal dwCreationDisposition As UInteger,
                                                                                     ByVal dwFlagsAndAttributes As UInteger, ByVal hTemplateFile As IntPtr) As IntPtr
     ''' <summary>
@@ -126,14 +126,14 @@ Public Class StorageDrive
     ''' <param name="lpBytesReturned">pointer to variable that receives the size, in bytes, of the data stored in the output buffer</param>
     ''' <param name="lpOverlapped">unused here</param>
     ''' <returns>ok</returns>
-    Protected Declare Function SDD_DeviceIoControlBuf Lib "kernel32.dll" Alias "DeviceIoControl" (ByVal hDevice As IntPtr, ByVal dwIoControlCode As UInteger,
+    Protected Declare Function DeviceIoControlBuf Lib "kernel32.dll" Alias "DeviceIoControl" (ByVal hDevice As IntPtr, ByVal dwIoControlCode As UInteger,
                                                                                         ByVal lpInBuffer As IntPtr, ByVal nInBufferSize As UInteger,
                                                                                         ByVal lpOutBuffer As IntPtr, ByVal nOutBufferSize As UInteger,
                                                                                         ByRef lpBytesReturned As UInteger, ByVal lpOverlapped As IntPtr) As Boolean
 
-    Protected Declare Unicode Function SDD_GetDiskFreeSpace Lib "kernel32.dll" Alias "GetDiskFreeSpaceW" (ByVal lpRootPathName As String, ByRef lpSectorsPerCluster As UInteger, ByRef lpBytesPerSector As UInteger, ByRef lpNumberOfFreeClusters As UInteger, ByRef lpTotalNumberOfClusters As UInteger) As Boolean
+    Protected Declare Unicode Function GetDiskFreeSpace Lib "kernel32.dll" Alias "GetDiskFreeSpaceW" (ByVal lpRootPathName As String, ByRef lpSectorsPerCluster As UInteger, ByRef lpBytesPerSector As UInteger, ByRef lpNumberOfFreeClusters As UInteger, ByRef lpTotalNumberOfClusters As UInteger) As Boolean
 
-    Protected Declare Function SDD_CloseHandle Lib "kernel32.dll" Alias "CloseHandle" (ByVal hObject As IntPtr) As Boolean
+    Protected Declare Function CloseHandle Lib "kernel32.dll" Alias "CloseHandle" (ByVal hObject As IntPtr) As Boolean
 
     ''' <summary>
     ''' Returns a handle to "\\.\X:" opened with zero access, enough for metadata control codes.
@@ -144,7 +144,7 @@ Public Class StorageDrive
         Const FILE_SHARE_READ As UInteger = &H1
         Const FILE_SHARE_WRITE As UInteger = &H2
         Const OPEN_EXISTING As UInteger = 3
-        Return SDD_CreateFile("\\.\" & Char.ToUpper(L) & ":", 0, FILE_SHARE_READ Or FILE_SHARE_WRITE, IntPtr.Zero, OPEN_EXISTING, 0, IntPtr.Zero)  ' dwDesiredAccess = 0 : device-level metadata access only
+        Return CreateFile("\\.\" & Char.ToUpper(L) & ":", 0, FILE_SHARE_READ Or FILE_SHARE_WRITE, IntPtr.Zero, OPEN_EXISTING, 0, IntPtr.Zero)  ' dwDesiredAccess = 0 : device-level metadata access only
     End Function
 
     ''' <summary>
@@ -226,7 +226,7 @@ Public Class StorageDrive
             ' stops after the first that returns a whole entry.
             For Each ioctl As UInteger In {IOCTL_STORAGE_GET_MEDIA_TYPES, IOCTL_DISK_GET_MEDIA_TYPES}
                 Dim bytesReturned As UInteger = 0
-                If SDD_DeviceIoControlBuf(hDevice, ioctl, IntPtr.Zero, 0, buffer, 768, bytesReturned, IntPtr.Zero) AndAlso bytesReturned >= GEOMETRY_SIZE Then
+                If DeviceIoControlBuf(hDevice, ioctl, IntPtr.Zero, 0, buffer, 768, bytesReturned, IntPtr.Zero) AndAlso bytesReturned >= GEOMETRY_SIZE Then
                     ' This is the loop's upper bound: 72 bytes returned gives count 2, so entries
                     ' 0 to 2. Bytes beyond the last whole entry are ignored.
                     Dim count As Integer = CInt(bytesReturned \ GEOMETRY_SIZE) - 1
@@ -242,7 +242,7 @@ Public Class StorageDrive
             Next
         Finally
             Runtime.InteropServices.Marshal.FreeHGlobal(buffer)
-            SDD_CloseHandle(hDevice)
+            CloseHandle(hDevice)
         End Try
 
         Return listProperty
@@ -316,7 +316,7 @@ Public Class StorageDrive
 
         ' FAT volume : type 12 / 16 determined from the cluster count (FAT32 already handled above).
         Dim sectorsPerCluster As UInteger = 0, bytesPerSector As UInteger = 0, freeClusters As UInteger = 0, totalClusters As UInteger = 0
-        If Not SDD_GetDiskFreeSpace(Char.ToUpper(L) & ":\", sectorsPerCluster, bytesPerSector, freeClusters, totalClusters) Then
+        If Not GetDiskFreeSpace(Char.ToUpper(L) & ":\", sectorsPerCluster, bytesPerSector, freeClusters, totalClusters) Then
             ' When the cluster count cannot be read, FAT16 is assumed.
             Return 16
         End If
@@ -403,57 +403,57 @@ Public Class StorageDrive
     ' cannot be obtained is simply left at default value.
 
 #Region "API for Win32_DiskDrive facade"
-    Private Const IOCTL_DISK_GET_DRIVE_GEOMETRY_X As UInteger = &H70000     ' returns DISK_GEOMETRY
-    Private Const IOCTL_DISK_GET_DRIVE_GEOMETRY_EX_X As UInteger = &H700A0  ' returns DISK_GEOMETRY_EX (adds Size)
-    Private Const IOCTL_STORAGE_QUERY_PROPERTY_X As UInteger = &H2D1400     ' storage descriptor / device type
-    Private Const IOCTL_STORAGE_GET_DEVICE_NUMBER_X As UInteger = &H2D1080  ' STORAGE_DEVICE_NUMBER
-    Private Const IOCTL_SCSI_GET_ADDRESS_X As UInteger = &H41018            ' SCSI_ADDRESS
-    Private Const IOCTL_DISK_GET_DRIVE_LAYOUT_EX_X As UInteger = &H70050    ' DRIVE_LAYOUT_INFORMATION_EX
-    Private Const IOCTL_STORAGE_CHECK_VERIFY_X As UInteger = &H2D4800       ' zero-length ; success=media loaded
-    Private Const IOCTL_DISK_IS_WRITABLE_X As UInteger = &H70024            ' zero-length ; success=writable ; Error=read-only
-    Private Const IOCTL_STORAGE_PREDICT_FAILURE_X As UInteger = &H2D1100    ' output: failure-prediction data
+    Private Const IOCTL_DISK_GET_DRIVE_GEOMETRY As UInteger = &H70000     ' returns DISK_GEOMETRY
+    Private Const IOCTL_DISK_GET_DRIVE_GEOMETRY_EX As UInteger = &H700A0  ' returns DISK_GEOMETRY_EX (adds Size)
+    Private Const IOCTL_STORAGE_QUERY_PROPERTY As UInteger = &H2D1400     ' storage descriptor / device type
+    Private Const IOCTL_STORAGE_GET_DEVICE_NUMBER As UInteger = &H2D1080  ' STORAGE_DEVICE_NUMBER
+    Private Const IOCTL_SCSI_GET_ADDRESS As UInteger = &H41018            ' SCSI_ADDRESS
+    Private Const IOCTL_DISK_GET_DRIVE_LAYOUT_EX As UInteger = &H70050    ' DRIVE_LAYOUT_INFORMATION_EX
+    Private Const IOCTL_STORAGE_CHECK_VERIFY As UInteger = &H2D4800       ' zero-length ; success=media loaded
+    Private Const IOCTL_DISK_IS_WRITABLE As UInteger = &H70024            ' zero-length ; success=writable ; Error=read-only
+    Private Const IOCTL_STORAGE_PREDICT_FAILURE As UInteger = &H2D1100    ' output: failure-prediction data
 
     ''' <summary>
     ''' Together these flags limit enumeration to present devices, listed by interface class.
     ''' </summary>
-    Private Const DIGCF_PRESENT_X As UInteger = &H2
-    Private Const DIGCF_DEVICEINTERFACE_X As UInteger = &H10
+    Private Const DIGCF_PRESENT As UInteger = &H2
+    Private Const DIGCF_DEVICEINTERFACE As UInteger = &H10
 
     ' --- CD/DVD/Blu-ray identifier ---
-    Private Const IOCTL_STORAGE_GET_MEDIA_TYPES_EX_X As UInteger = &H2D0C04
-    Private Const IOCTL_SCSI_PASS_THROUGH_DIRECT_X As UInteger = &H4D014    ' send a SCSI command directly to optical drive
+    Private Const IOCTL_STORAGE_GET_MEDIA_TYPES_EX As UInteger = &H2D0C04
+    Private Const IOCTL_SCSI_PASS_THROUGH_DIRECT As UInteger = &H4D014    ' send a SCSI command directly to optical drive
 
-    Private Declare Unicode Function SDD_SetupDiGetClassDevs Lib "setupapi.dll" Alias "SetupDiGetClassDevsW" (ByRef ClassGuid As Guid, ByVal Enumerator As String, ByVal hwndParent As IntPtr, ByVal Flags As UInteger) As IntPtr
+    Private Declare Unicode Function SetupDiGetClassDevs Lib "setupapi.dll" Alias "SetupDiGetClassDevsW" (ByRef ClassGuid As Guid, ByVal Enumerator As String, ByVal hwndParent As IntPtr, ByVal Flags As UInteger) As IntPtr
 
-    Private Declare Function SDD_SetupDiEnumDeviceInterfaces Lib "setupapi.dll" Alias "SetupDiEnumDeviceInterfaces" (ByVal DeviceInfoSet As IntPtr, ByVal DeviceInfoData As IntPtr, ByRef InterfaceClassGuid As Guid, ByVal MemberIndex As UInteger, ByRef DeviceInterfaceData As SDD_SP_DEVICE_INTERFACE_DATA) As Boolean
+    Private Declare Function SetupDiEnumDeviceInterfaces Lib "setupapi.dll" Alias "SetupDiEnumDeviceInterfaces" (ByVal DeviceInfoSet As IntPtr, ByVal DeviceInfoData As IntPtr, ByRef InterfaceClassGuid As Guid, ByVal MemberIndex As UInteger, ByRef DeviceInterfaceData As SP_DEVICE_INTERFACE_DATA) As Boolean
 
-    Private Declare Unicode Function SDD_SetupDiGetDeviceInterfaceDetail Lib "setupapi.dll" Alias "SetupDiGetDeviceInterfaceDetailW" (ByVal DeviceInfoSet As IntPtr, ByRef DeviceInterfaceData As SDD_SP_DEVICE_INTERFACE_DATA, ByVal DeviceInterfaceDetailData As IntPtr, ByVal DeviceInterfaceDetailDataSize As UInteger, ByRef RequiredSize As UInteger, ByRef DeviceInfoData As SDD_SP_DEVINFO_DATA) As Boolean
+    Private Declare Unicode Function SetupDiGetDeviceInterfaceDetail Lib "setupapi.dll" Alias "SetupDiGetDeviceInterfaceDetailW" (ByVal DeviceInfoSet As IntPtr, ByRef DeviceInterfaceData As SP_DEVICE_INTERFACE_DATA, ByVal DeviceInterfaceDetailData As IntPtr, ByVal DeviceInterfaceDetailDataSize As UInteger, ByRef RequiredSize As UInteger, ByRef DeviceInfoData As SP_DEVINFO_DATA) As Boolean
 
-    Private Declare Unicode Function SDD_SetupDiGetDeviceRegistryProperty Lib "setupapi.dll" Alias "SetupDiGetDeviceRegistryPropertyW" (ByVal DeviceInfoSet As IntPtr, ByRef DeviceInfoData As SDD_SP_DEVINFO_DATA, ByVal [Property] As UInteger, ByRef PropertyRegDataType As UInteger, ByVal PropertyBuffer As IntPtr, ByVal PropertyBufferSize As UInteger, ByRef RequiredSize As UInteger) As Boolean
+    Private Declare Unicode Function SetupDiGetDeviceRegistryProperty Lib "setupapi.dll" Alias "SetupDiGetDeviceRegistryPropertyW" (ByVal DeviceInfoSet As IntPtr, ByRef DeviceInfoData As SP_DEVINFO_DATA, ByVal [Property] As UInteger, ByRef PropertyRegDataType As UInteger, ByVal PropertyBuffer As IntPtr, ByVal PropertyBufferSize As UInteger, ByRef RequiredSize As UInteger) As Boolean
 
-    Private Declare Unicode Function SDD_SetupDiGetDeviceProperty Lib "setupapi.dll" Alias "SetupDiGetDevicePropertyW" (ByVal DeviceInfoSet As IntPtr, ByRef DeviceInfoData As SDD_SP_DEVINFO_DATA, ByRef PropertyKey As SDD_DEVPROPKEY, ByRef PropertyType As UInteger, ByVal PropertyBuffer As IntPtr, ByVal PropertyBufferSize As UInteger, ByRef RequiredSize As UInteger, ByVal Flags As UInteger) As Boolean
+    Private Declare Unicode Function SetupDiGetDeviceProperty Lib "setupapi.dll" Alias "SetupDiGetDevicePropertyW" (ByVal DeviceInfoSet As IntPtr, ByRef DeviceInfoData As SP_DEVINFO_DATA, ByRef PropertyKey As DEVPROPKEY, ByRef PropertyType As UInteger, ByVal PropertyBuffer As IntPtr, ByVal PropertyBufferSize As UInteger, ByRef RequiredSize As UInteger, ByVal Flags As UInteger) As Boolean
 
-    Private Declare Function SDD_SetupDiDestroyDeviceInfoList Lib "setupapi.dll" Alias "SetupDiDestroyDeviceInfoList" (ByVal DeviceInfoSet As IntPtr) As Boolean
+    Private Declare Function SetupDiDestroyDeviceInfoList Lib "setupapi.dll" Alias "SetupDiDestroyDeviceInfoList" (ByVal DeviceInfoSet As IntPtr) As Boolean
 
     <Runtime.InteropServices.DllImport("cfgmgr32.dll", EntryPoint:="CM_Get_DevNode_Status")>
-    Private Shared Function SDD_CM_Get_DevNode_Status(ByRef pulStatus As UInteger, ByRef pulProblemNumber As UInteger, ByVal dnDevInst As UInteger, ByVal ulFlags As UInteger) As UInteger
+    Private Shared Function CM_Get_DevNode_Status(ByRef pulStatus As UInteger, ByRef pulProblemNumber As UInteger, ByVal dnDevInst As UInteger, ByVal ulFlags As UInteger) As UInteger
     End Function
 
     <Runtime.InteropServices.DllImport("cfgmgr32.dll", EntryPoint:="CM_Get_Device_IDW", CharSet:=Runtime.InteropServices.CharSet.Unicode)>
-    Private Shared Function SDD_CM_Get_Device_ID(ByVal dnDevInst As UInteger, ByVal Buffer As Text.StringBuilder, ByVal BufferLen As UInteger, ByVal ulFlags As UInteger) As UInteger
+    Private Shared Function CM_Get_Device_ID(ByVal dnDevInst As UInteger, ByVal Buffer As Text.StringBuilder, ByVal BufferLen As UInteger, ByVal ulFlags As UInteger) As UInteger
     End Function
 
-    Private Declare Unicode Function SDD_QueryDosDevice Lib "kernel32.dll" Alias "QueryDosDeviceW" (ByVal lpDeviceName As String, ByVal lpTargetPath As Text.StringBuilder, ByVal ucchMax As UInteger) As UInteger
+    Private Declare Unicode Function QueryDosDevice Lib "kernel32.dll" Alias "QueryDosDeviceW" (ByVal lpDeviceName As String, ByVal lpTargetPath As Text.StringBuilder, ByVal ucchMax As UInteger) As UInteger
 
-    Private Shared ReadOnly GUID_DEVINTERFACE_DISK_X As New Guid("53F56307-B6BF-11D0-94F2-00A0C91EFB8B")
-    Private Shared ReadOnly GUID_DEVINTERFACE_FLOPPY_X As New Guid("53F56311-B6BF-11D0-94F2-00A0C91EFB8B")
+    Private Shared ReadOnly GUID_DEVINTERFACE_DISK As New Guid("53F56307-B6BF-11D0-94F2-00A0C91EFB8B")
+    Private Shared ReadOnly GUID_DEVINTERFACE_FLOPPY As New Guid("53F56311-B6BF-11D0-94F2-00A0C91EFB8B")
     Private Shared ReadOnly DEVPKEY_Device_InstallDate_Guid As New Guid("83DA6326-97A6-4088-9453-A1923F573B29")
 
     ' --- Optical disc DeviceIoControl ---
     ' read optical media type (BD Blu-ray)
-    Private Shared ReadOnly GUID_DEVINTERFACE_CDROM_X As New Guid("53F56308-B6BF-11D0-94F2-00A0C91EFB8B")
+    Private Shared ReadOnly GUID_DEVINTERFACE_CDROM As New Guid("53F56308-B6BF-11D0-94F2-00A0C91EFB8B")
     ' read Tape known type too
-    Private Shared ReadOnly GUID_DEVINTERFACE_TAPE_X As New Guid("53F5630B-B6BF-11D0-94F2-00A0C91EFB8B")
+    Private Shared ReadOnly GUID_DEVINTERFACE_TAPE As New Guid("53F5630B-B6BF-11D0-94F2-00A0C91EFB8B")
 #End Region
 
 #Region "SetupAPI helper structs / enums"
@@ -483,12 +483,12 @@ Public Class StorageDrive
         Public Extra As Long
     End Structure
 
-    Private Structure SDD_DEVPROPKEY
+    Private Structure DEVPROPKEY
         Public fmtid As Guid
         Public pid As UInteger
     End Structure
 
-    Private Structure SDD_SP_DEVICE_INTERFACE_DATA
+    Private Structure SP_DEVICE_INTERFACE_DATA
         ''' <summary>
         ''' cbSize must be set to Marshal.SizeOf of this structure before each enumeration call, as
         ''' the loops do.
@@ -499,7 +499,7 @@ Public Class StorageDrive
         Public Reserved As IntPtr
     End Structure
 
-    Private Structure SDD_SP_DEVINFO_DATA
+    Private Structure SP_DEVINFO_DATA
         ''' <summary>
         ''' cbSize must be set to Marshal.SizeOf of this structure before it is passed to SetupAPI.
         ''' </summary>
@@ -555,7 +555,7 @@ Public Class StorageDrive
             ' STORAGE_DEVICE_NUMBER is three 32-bit fields, 12 bytes in all, and the device number
             ' is the second, at offset 4. The -1 returned on failure is the "unknown" value that
             ' FindDevNode skips.
-            If SDD_DeviceIoControlBuf(h, IOCTL_STORAGE_GET_DEVICE_NUMBER_X, IntPtr.Zero, 0, buf, 12, ret, IntPtr.Zero) Then Return Runtime.InteropServices.Marshal.ReadInt32(buf, 4) ' DeviceNumber
+            If DeviceIoControlBuf(h, IOCTL_STORAGE_GET_DEVICE_NUMBER, IntPtr.Zero, 0, buf, 12, ret, IntPtr.Zero) Then Return Runtime.InteropServices.Marshal.ReadInt32(buf, 4) ' DeviceNumber
             Return -1
         Finally
             Runtime.InteropServices.Marshal.FreeHGlobal(buf)
@@ -565,20 +565,20 @@ Public Class StorageDrive
     Private Shared Function DeviceNumberOfPath(path As String) As Integer
         ' Share mode 3 is read plus write sharing and creation 3 is open-existing, the same values
         ' OpenDrive names; access 0 is enough for the device-number query.
-        Dim hDevice As IntPtr = SDD_CreateFile(path, 0, 3, IntPtr.Zero, 3, 0, IntPtr.Zero)
+        Dim hDevice As IntPtr = CreateFile(path, 0, 3, IntPtr.Zero, 3, 0, IntPtr.Zero)
         If hDevice = New IntPtr(-1) Then Return -1
         Try
             Return DeviceNumberOfHandle(hDevice)
         Finally
-            SDD_CloseHandle(hDevice)
+            CloseHandle(hDevice)
         End Try
     End Function
 
-    Private Shared Function GetInterfacePath(hSet As IntPtr, ByRef ifd As SDD_SP_DEVICE_INTERFACE_DATA, ByRef did As SDD_SP_DEVINFO_DATA) As String
+    Private Shared Function GetInterfacePath(hSet As IntPtr, ByRef ifd As SP_DEVICE_INTERFACE_DATA, ByRef did As SP_DEVINFO_DATA) As String
         Dim required As UInteger = 0
         ' This first call passes no buffer only to learn the needed size; its False return is
         ' expected and ignored, and a zero size means the interface cannot be described.
-        SDD_SetupDiGetDeviceInterfaceDetail(hSet, ifd, IntPtr.Zero, 0, required, did)
+        SetupDiGetDeviceInterfaceDetail(hSet, ifd, IntPtr.Zero, 0, required, did)
         If required = 0 Then Return Nothing
 
         Dim buf As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(CInt(required))
@@ -586,7 +586,7 @@ Public Class StorageDrive
             ' cbSize must be the size of the fixed part of the detail structure, not of the whole
             ' buffer: 8 on 64-bit and 6 on 32-bit.
             Runtime.InteropServices.Marshal.WriteInt32(buf, 0, If(IntPtr.Size = 8, 8, 6)) ' cbSize of SP_DEVICE_INTERFACE_DETAIL_DATA
-            If Not SDD_SetupDiGetDeviceInterfaceDetail(hSet, ifd, buf, required, required, did) Then Return Nothing
+            If Not SetupDiGetDeviceInterfaceDetail(hSet, ifd, buf, required, required, did) Then Return Nothing
             ' The device path starts right after the 4-byte cbSize field and is read up to its
             ' terminating NUL.
             Return Runtime.InteropServices.Marshal.PtrToStringUni(New IntPtr(buf.ToInt64() + 4L))
@@ -601,14 +601,14 @@ Public Class StorageDrive
     ''' a path. Passing -1 for either argument disables that test, because indexes start at 0 and
     ''' negative numbers are never compared.
     ''' </summary>
-    Private Shared Function FindDevNode(interfaceGuid As Guid, wantedDeviceNumber As Integer, fallbackOrdinal As Integer, ByRef hSet As IntPtr, ByRef did As SDD_SP_DEVINFO_DATA) As Boolean
+    Private Shared Function FindDevNode(interfaceGuid As Guid, wantedDeviceNumber As Integer, fallbackOrdinal As Integer, ByRef hSet As IntPtr, ByRef did As SP_DEVINFO_DATA) As Boolean
         ' finds the devnode whose device number is wantedDeviceNumber ; else the one at fallbackOrdinal ; else the only one.
         ' On success hSet stays open and must be destroyed by the caller.
         Dim classGuid As Guid = interfaceGuid
-        hSet = SDD_SetupDiGetClassDevs(classGuid, Nothing, IntPtr.Zero, DIGCF_PRESENT_X Or DIGCF_DEVICEINTERFACE_X)
+        hSet = SetupDiGetClassDevs(classGuid, Nothing, IntPtr.Zero, DIGCF_PRESENT Or DIGCF_DEVICEINTERFACE)
         Dim memberIndex As UInteger
         Dim found As Integer
-        Dim first As SDD_SP_DEVINFO_DATA = Nothing, byOrdinal As SDD_SP_DEVINFO_DATA = Nothing
+        Dim first As SP_DEVINFO_DATA = Nothing, byOrdinal As SP_DEVINFO_DATA = Nothing
         ' SetupDiGetClassDevs signals failure with INVALID_HANDLE_VALUE; hSet is reset to zero so
         ' callers never destroy an invalid set.
         If hSet = New IntPtr(-1) Then
@@ -620,12 +620,12 @@ Public Class StorageDrive
         found = 0
         Dim hasOrdinal As Boolean = False
         While True
-            Dim ifd As SDD_SP_DEVICE_INTERFACE_DATA = Nothing
-            ifd.cbSize = Runtime.InteropServices.Marshal.SizeOf(GetType(SDD_SP_DEVICE_INTERFACE_DATA))
-            If Not SDD_SetupDiEnumDeviceInterfaces(hSet, IntPtr.Zero, classGuid, memberIndex, ifd) Then Exit While
+            Dim ifd As SP_DEVICE_INTERFACE_DATA = Nothing
+            ifd.cbSize = Runtime.InteropServices.Marshal.SizeOf(GetType(SP_DEVICE_INTERFACE_DATA))
+            If Not SetupDiEnumDeviceInterfaces(hSet, IntPtr.Zero, classGuid, memberIndex, ifd) Then Exit While
 
-            Dim dev As SDD_SP_DEVINFO_DATA = Nothing
-            dev.cbSize = Runtime.InteropServices.Marshal.SizeOf(GetType(SDD_SP_DEVINFO_DATA))
+            Dim dev As SP_DEVINFO_DATA = Nothing
+            dev.cbSize = Runtime.InteropServices.Marshal.SizeOf(GetType(SP_DEVINFO_DATA))
             Dim path As String = GetInterfacePath(hSet, ifd, dev)
             If path IsNot Nothing Then
                 found += 1
@@ -653,18 +653,18 @@ Public Class StorageDrive
             did = first
             Return True
         Else
-            SDD_SetupDiDestroyDeviceInfoList(hSet)
+            SetupDiDestroyDeviceInfoList(hSet)
             hSet = IntPtr.Zero
             Return False
         End If
     End Function
 
-    Private Shared Function DevRegString(hSet As IntPtr, ByRef did As SDD_SP_DEVINFO_DATA, prop As UInteger) As String
+    Private Shared Function DevRegString(hSet As IntPtr, ByRef did As SP_DEVINFO_DATA, prop As UInteger) As String
         Dim buf As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(2048)
         Try
             Dim regType As UInteger = 0
             Dim required As UInteger = 0
-            If SDD_SetupDiGetDeviceRegistryProperty(hSet, did, prop, regType, buf, 2048, required) Then
+            If SetupDiGetDeviceRegistryProperty(hSet, did, prop, regType, buf, 2048, required) Then
                 ' The string is read up to its first NUL, so for multi-string properties only the
                 ' first string is kept; a failed read gives "".
                 Dim s As String = Runtime.InteropServices.Marshal.PtrToStringUni(buf)
@@ -680,7 +680,7 @@ Public Class StorageDrive
     ''' Fills descriptive and PnP fields from the devnode found by FindDevNode. Each group has its
     ''' own Try, so a missing value does not stop the later ones.
     ''' </summary>
-    Private Shared Sub FillFromDevNode(hSet As IntPtr, ByRef did As SDD_SP_DEVINFO_DATA, ByRef info As Win32_DiskDrive)
+    Private Shared Sub FillFromDevNode(hSet As IntPtr, ByRef did As SP_DEVINFO_DATA, ByRef info As Win32_DiskDrive)
         Try
             info.Description = DevRegString(hSet, did, 0)   ' SPDRP_DEVICEDESC
             info.Manufacturer = DevRegString(hSet, did, 11) ' SPDRP_MFG
@@ -694,7 +694,7 @@ Public Class StorageDrive
 
         Try
             Dim sb As New Text.StringBuilder(512)
-            If SDD_CM_Get_Device_ID(did.DevInst, sb, 512, 0) = 0 Then info.PNPDeviceID = sb.ToString
+            If CM_Get_Device_ID(did.DevInst, sb, 512, 0) = 0 Then info.PNPDeviceID = sb.ToString
         Catch
         End Try
 
@@ -703,7 +703,7 @@ Public Class StorageDrive
             Dim problem As UInteger = 0
             ' Zero means success for configuration-manager calls. A nonzero problem number marks
             ' the device "Error" and is kept as ConfigManagerErrorCode.
-            If SDD_CM_Get_DevNode_Status(status, problem, did.DevInst, 0) = 0 Then
+            If CM_Get_DevNode_Status(status, problem, did.DevInst, 0) = 0 Then
                 info.ConfigManagerErrorCode = problem
                 info.Status = If(problem = 0, "OK", "Error")
             End If
@@ -711,7 +711,7 @@ Public Class StorageDrive
         End Try
 
         Try
-            Dim key As SDD_DEVPROPKEY = Nothing
+            Dim key As DEVPROPKEY = Nothing
             key.fmtid = DEVPKEY_Device_InstallDate_Guid
             key.pid = 100
             Dim buf As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(16)
@@ -720,7 +720,7 @@ Public Class StorageDrive
                 Dim required As UInteger = 0
                 ' The value is accepted only when typed as FILETIME; 8 bytes, one FILETIME, are
                 ' offered from the 16-byte buffer.
-                If SDD_SetupDiGetDeviceProperty(hSet, did, key, propType, buf, 8, required, 0) AndAlso propType = &H10UI Then ' DEVPROP_TYPE_FILETIME
+                If SetupDiGetDeviceProperty(hSet, did, key, propType, buf, 8, required, 0) AndAlso propType = &H10UI Then ' DEVPROP_TYPE_FILETIME
                     ' Formatted in UTC with the invariant culture, so the text does not depend on
                     ' the local time zone or culture.
                     info.InstallDate = DateTime.FromFileTimeUtc(Runtime.InteropServices.Marshal.ReadInt64(buf, 0)).ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
@@ -752,9 +752,9 @@ Public Class StorageDrive
                 ' The extended geometry is tried first because it also reports the real disk size.
                 ' isEx records which reply the buffer holds; both begin with the same 24-byte
                 ' DISK_GEOMETRY.
-                Dim ok As Boolean = SDD_DeviceIoControlBuf(h, IOCTL_DISK_GET_DRIVE_GEOMETRY_EX_X, IntPtr.Zero, 0, geo, 512, ret, IntPtr.Zero)
+                Dim ok As Boolean = DeviceIoControlBuf(h, IOCTL_DISK_GET_DRIVE_GEOMETRY_EX, IntPtr.Zero, 0, geo, 512, ret, IntPtr.Zero)
                 Dim isEx As Boolean = ok
-                If Not ok Then ok = SDD_DeviceIoControlBuf(h, IOCTL_DISK_GET_DRIVE_GEOMETRY_X, IntPtr.Zero, 0, geo, 512, ret, IntPtr.Zero)
+                If Not ok Then ok = DeviceIoControlBuf(h, IOCTL_DISK_GET_DRIVE_GEOMETRY, IntPtr.Zero, 0, geo, 512, ret, IntPtr.Zero)
                 If ok Then
                     Dim cylinders As Long = Runtime.InteropServices.Marshal.ReadInt64(geo, 0)
                     Dim mediaType As Integer = Runtime.InteropServices.Marshal.ReadInt32(geo, 8)
@@ -800,7 +800,7 @@ Public Class StorageDrive
                 Runtime.InteropServices.Marshal.WriteInt32(query, 8, 0)
                 ' At least 36 bytes must come back so the fixed descriptor fields through BusType
                 ' at offset 28 are present; string offsets are checked against ret by AnsiAt.
-                If SDD_DeviceIoControlBuf(h, IOCTL_STORAGE_QUERY_PROPERTY_X, query, 12, desc, 1024, ret, IntPtr.Zero) AndAlso ret >= 36 Then
+                If DeviceIoControlBuf(h, IOCTL_STORAGE_QUERY_PROPERTY, query, 12, desc, 1024, ret, IntPtr.Zero) AndAlso ret >= 36 Then
                     Dim size As Integer = CInt(ret)
                     removable = Runtime.InteropServices.Marshal.ReadByte(desc, 10) <> 0                                       ' RemovableMedia
                     info.FirmwareRevision = AnsiAt(desc, size, Runtime.InteropServices.Marshal.ReadInt32(desc, 20))         ' ProductRevisionOffset
@@ -832,7 +832,7 @@ Public Class StorageDrive
             Try
                 ' SCSI_ADDRESS begins with a 4-byte length, followed by one byte each for port,
                 ' path (stored as SCSIBus), target and LUN.
-                If SDD_DeviceIoControlBuf(h, IOCTL_SCSI_GET_ADDRESS_X, IntPtr.Zero, 0, address, 8, ret, IntPtr.Zero) Then
+                If DeviceIoControlBuf(h, IOCTL_SCSI_GET_ADDRESS, IntPtr.Zero, 0, address, 8, ret, IntPtr.Zero) Then
                     info.SCSIPort = Runtime.InteropServices.Marshal.ReadByte(address, 4)
                     info.SCSIBus = Runtime.InteropServices.Marshal.ReadByte(address, 5)
                     info.SCSITargetId = Runtime.InteropServices.Marshal.ReadByte(address, 6)
@@ -851,7 +851,7 @@ Public Class StorageDrive
             Try
                 ' The layout header is 48 bytes and each partition entry 144 bytes, so 32 KB holds
                 ' up to 227 entries; a reply shorter than the header is ignored.
-                If SDD_DeviceIoControlBuf(h, IOCTL_DISK_GET_DRIVE_LAYOUT_EX_X, IntPtr.Zero, 0, layout, CUInt(layoutSize), ret, IntPtr.Zero) AndAlso ret >= 48 Then
+                If DeviceIoControlBuf(h, IOCTL_DISK_GET_DRIVE_LAYOUT_EX, IntPtr.Zero, 0, layout, CUInt(layoutSize), ret, IntPtr.Zero) AndAlso ret >= 48 Then
                     Dim style As Integer = Runtime.InteropServices.Marshal.ReadInt32(layout, 0)
                     Dim count As Integer = Runtime.InteropServices.Marshal.ReadInt32(layout, 4)
                     ' Only style 0 carries a 32-bit signature at offset 8. The mask turns a
@@ -879,13 +879,13 @@ Public Class StorageDrive
         Try
             ' These zero-length calls report only through their return value: success means media
             ' is present, or the disk is writable.
-            info.MediaLoaded = SDD_DeviceIoControlBuf(h, IOCTL_STORAGE_CHECK_VERIFY_X, IntPtr.Zero, 0, IntPtr.Zero, 0, ret, IntPtr.Zero)
-            writable = SDD_DeviceIoControlBuf(h, IOCTL_DISK_IS_WRITABLE_X, IntPtr.Zero, 0, IntPtr.Zero, 0, ret, IntPtr.Zero)
+            info.MediaLoaded = DeviceIoControlBuf(h, IOCTL_STORAGE_CHECK_VERIFY, IntPtr.Zero, 0, IntPtr.Zero, 0, ret, IntPtr.Zero)
+            writable = DeviceIoControlBuf(h, IOCTL_DISK_IS_WRITABLE, IntPtr.Zero, 0, IntPtr.Zero, 0, ret, IntPtr.Zero)
             Dim predict As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(520)
             Try
                 ' Capability 10 is granted whenever the prediction call succeeds; the returned
                 ' data in predict is not examined.
-                predictFailure = SDD_DeviceIoControlBuf(h, IOCTL_STORAGE_PREDICT_FAILURE_X, IntPtr.Zero, 0, predict, 520, ret, IntPtr.Zero)
+                predictFailure = DeviceIoControlBuf(h, IOCTL_STORAGE_PREDICT_FAILURE, IntPtr.Zero, 0, predict, 520, ret, IntPtr.Zero)
             Finally
                 Runtime.InteropServices.Marshal.FreeHGlobal(predict)
             End Try
@@ -899,7 +899,7 @@ Public Class StorageDrive
                 ' The storage-class code is tried before the disk-class one. The first that
                 ' returns at least one 24-byte entry is used, and the other is skipped.
                 For Each ioctl As UInteger In {IOCTL_STORAGE_GET_MEDIA_TYPES, IOCTL_DISK_GET_MEDIA_TYPES}
-                    If SDD_DeviceIoControlBuf(h, ioctl, IntPtr.Zero, 0, mediaBuf, 768, ret, IntPtr.Zero) AndAlso ret >= 24 Then
+                    If DeviceIoControlBuf(h, ioctl, IntPtr.Zero, 0, mediaBuf, 768, ret, IntPtr.Zero) AndAlso ret >= 24 Then
                         Dim count As Integer = CInt(ret \ 24)
                         Dim maxSize As Long = 0
                         Dim minBlock As Long = Long.MaxValue
@@ -938,7 +938,7 @@ Public Class StorageDrive
             Try
                 ' Runs after the DISK_GEOMETRY step; when it yields names, it overrides the
                 ' NumberOfMediaSupported and MediaType set there.
-                If SDD_DeviceIoControlBuf(h, IOCTL_STORAGE_GET_MEDIA_TYPES_EX_X, IntPtr.Zero, 0, mediaEx, 4096, ret, IntPtr.Zero) AndAlso ret >= 8 Then
+                If DeviceIoControlBuf(h, IOCTL_STORAGE_GET_MEDIA_TYPES_EX, IntPtr.Zero, 0, mediaEx, 4096, ret, IntPtr.Zero) AndAlso ret >= 8 Then
                     Dim deviceType As Integer = Runtime.InteropServices.Marshal.ReadInt32(mediaEx, 0)
                     Dim count As Integer = Runtime.InteropServices.Marshal.ReadInt32(mediaEx, 4)
                     Dim names As New List(Of String)
@@ -1006,24 +1006,24 @@ Public Class StorageDrive
         diskdrv.DeviceID = diskdrv.Name
         diskdrv.SystemName = Environment.MachineName
 
-        Dim hDevice As IntPtr = SDD_CreateFile("\\.\PhysicalDrive" & index, 0, 3, IntPtr.Zero, 3, 0, IntPtr.Zero)
+        Dim hDevice As IntPtr = CreateFile("\\.\PhysicalDrive" & index, 0, 3, IntPtr.Zero, 3, 0, IntPtr.Zero)
         If hDevice <> New IntPtr(-1) Then
             Try
                 FillFromIoctl(hDevice, diskdrv)
             Finally
-                SDD_CloseHandle(hDevice)
+                CloseHandle(hDevice)
             End Try
         End If
 
         Dim hSet As IntPtr = IntPtr.Zero
-        Dim did As SDD_SP_DEVINFO_DATA = Nothing
+        Dim did As SP_DEVINFO_DATA = Nothing
         ' Ordinal -1 disables the position fallback, so the devnode is matched by device number,
         ' or taken when it is the only disk.
-        If FindDevNode(GUID_DEVINTERFACE_DISK_X, index, -1, hSet, did) Then
+        If FindDevNode(GUID_DEVINTERFACE_DISK, index, -1, hSet, did) Then
             Try
                 FillFromDevNode(hSet, did, diskdrv)
             Finally
-                SDD_SetupDiDestroyDeviceInfoList(hSet)
+                SetupDiDestroyDeviceInfoList(hSet)
             End Try
         End If
         Return diskdrv
@@ -1050,7 +1050,7 @@ Public Class StorageDrive
                 ' when the drive could not be opened.
                 devNumber = DeviceNumberOfHandle(hDevice)
             Finally
-                SDD_CloseHandle(hDevice)
+                CloseHandle(hDevice)
             End Try
         End If
         ' The generic disk-class interface does not carry the floppy controller node.
@@ -1058,7 +1058,7 @@ Public Class StorageDrive
         Dim floppyIndex As Integer = -1
         Try
             Dim sb As New Text.StringBuilder(260)
-            If SDD_QueryDosDevice(L & ":", sb, 260) <> 0 Then
+            If QueryDosDevice(L & ":", sb, 260) <> 0 Then
                 Dim m = Text.RegularExpressions.Regex.Match(sb.ToString, "Floppy(\d+)")
                 ' A target such as "\Device\Floppy0" gives index 0, used as the fallback position
                 ' when the device number does not match.
@@ -1068,12 +1068,12 @@ Public Class StorageDrive
         End Try
 
         Dim hSet As IntPtr = IntPtr.Zero
-        Dim did As SDD_SP_DEVINFO_DATA = Nothing
-        If FindDevNode(GUID_DEVINTERFACE_FLOPPY_X, devNumber, floppyIndex, hSet, did) Then
+        Dim did As SP_DEVINFO_DATA = Nothing
+        If FindDevNode(GUID_DEVINTERFACE_FLOPPY, devNumber, floppyIndex, hSet, did) Then
             Try
                 FillFromDevNode(hSet, did, diskdrv)
             Finally
-                SDD_SetupDiDestroyDeviceInfoList(hSet)
+                SetupDiDestroyDeviceInfoList(hSet)
             End Try
         End If
 
@@ -1097,7 +1097,7 @@ Public Class StorageDrive
         ' or zero.
         busType = 0 : removable = False : deviceType = 0
 
-        Dim hDevice As IntPtr = SDD_CreateFile(devicePath, 0, 3, IntPtr.Zero, 3, 0, IntPtr.Zero)
+        Dim hDevice As IntPtr = CreateFile(devicePath, 0, 3, IntPtr.Zero, 3, 0, IntPtr.Zero)
         If hDevice = New IntPtr(-1) Then Return False
 
         Dim inBuf As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(12)
@@ -1108,7 +1108,7 @@ Public Class StorageDrive
             Runtime.InteropServices.Marshal.WriteInt32(inBuf, 8, 0)  '
             Dim ret As UInteger = 0
 
-            If Not SDD_DeviceIoControlBuf(hDevice, IOCTL_STORAGE_QUERY_PROPERTY_X, inBuf, 12, outBuf, 1024, ret, IntPtr.Zero) Then Return False
+            If Not DeviceIoControlBuf(hDevice, IOCTL_STORAGE_QUERY_PROPERTY, inBuf, 12, outBuf, 1024, ret, IntPtr.Zero) Then Return False
             ' Shorter replies lack the fields read below, which reach BusType at offset 28.
             If ret < 36 Then Return False
 
@@ -1126,7 +1126,7 @@ Public Class StorageDrive
         Finally
             Runtime.InteropServices.Marshal.FreeHGlobal(inBuf)
             Runtime.InteropServices.Marshal.FreeHGlobal(outBuf)
-            SDD_CloseHandle(hDevice)
+            CloseHandle(hDevice)
         End Try
     End Function
 
@@ -1139,12 +1139,12 @@ Public Class StorageDrive
     Private Shared Sub FillFromInterfaceClass(interfaceGuid As Guid, wanted As Integer, ordinal As Integer, ByRef info As Win32_DiskDrive)
         ' equivalent to FillFromDevNode except it applies to a generic DeviceInterface GUID (CD-ROM, BD/DVD, tape reader, ...)
         Dim hSet As IntPtr = IntPtr.Zero
-        Dim did As SDD_SP_DEVINFO_DATA = Nothing
+        Dim did As SP_DEVINFO_DATA = Nothing
         If FindDevNode(interfaceGuid, wanted, ordinal, hSet, did) Then
             Try
                 FillFromDevNode(hSet, did, info)
             Finally
-                SDD_SetupDiDestroyDeviceInfoList(hSet)
+                SetupDiDestroyDeviceInfoList(hSet)
             End Try
         End If
     End Sub
@@ -1163,13 +1163,13 @@ Public Class StorageDrive
                 FillFromIoctl(hDevice, info)
                 devNumber = DeviceNumberOfHandle(hDevice)
             Finally
-                SDD_CloseHandle(hDevice)
+                CloseHandle(hDevice)
             End Try
         End If
 
         ' No ordinal fallback here, so a drive whose number is unknown is matched only when it is
         ' the single optical interface.
-        FillFromInterfaceClass(GUID_DEVINTERFACE_CDROM_X, devNumber, -1, info)
+        FillFromInterfaceClass(GUID_DEVINTERFACE_CDROM, devNumber, -1, info)
         Return info
     End Function
 
@@ -1183,18 +1183,18 @@ Public Class StorageDrive
 
         Dim devNumber As Integer = -1
 
-        Dim hDevice As IntPtr = SDD_CreateFile(info.Name, 0, 3, IntPtr.Zero, 3, 0, IntPtr.Zero)
+        Dim hDevice As IntPtr = CreateFile(info.Name, 0, 3, IntPtr.Zero, 3, 0, IntPtr.Zero)
         If hDevice <> New IntPtr(-1) Then
             Try
                 FillFromIoctl(hDevice, info)
                 devNumber = DeviceNumberOfHandle(hDevice)
             Finally
-                SDD_CloseHandle(hDevice)
+                CloseHandle(hDevice)
             End Try
         End If
 
         ' The tape number n doubles as the fallback position in the tape interface list.
-        FillFromInterfaceClass(GUID_DEVINTERFACE_TAPE_X, devNumber, n, info)
+        FillFromInterfaceClass(GUID_DEVINTERFACE_TAPE, devNumber, n, info)
         Return info
     End Function
 
@@ -1204,41 +1204,41 @@ Public Class StorageDrive
 
     Public Shared Function GetTapeDriveCount() As Integer
         ' get the total count of tape driver(s)  (enumerated via SetupAPI GUID_DEVINTERFACE_TAPE)
-        Dim classGuid As Guid = GUID_DEVINTERFACE_TAPE_X
-        Dim hSet As IntPtr = SDD_SetupDiGetClassDevs(classGuid, Nothing, IntPtr.Zero, DIGCF_PRESENT_X Or DIGCF_DEVICEINTERFACE_X)
+        Dim classGuid As Guid = GUID_DEVINTERFACE_TAPE
+        Dim hSet As IntPtr = SetupDiGetClassDevs(classGuid, Nothing, IntPtr.Zero, DIGCF_PRESENT Or DIGCF_DEVICEINTERFACE)
         ' Both zero and INVALID_HANDLE_VALUE count as failure, giving 0.
         If hSet = New IntPtr(-1) OrElse hSet = IntPtr.Zero Then Return 0
 
         Try
             Dim cnt As Integer = 0
             While True
-                Dim ifd As SDD_SP_DEVICE_INTERFACE_DATA = Nothing
-                ifd.cbSize = Runtime.InteropServices.Marshal.SizeOf(GetType(SDD_SP_DEVICE_INTERFACE_DATA))
+                Dim ifd As SP_DEVICE_INTERFACE_DATA = Nothing
+                ifd.cbSize = Runtime.InteropServices.Marshal.SizeOf(GetType(SP_DEVICE_INTERFACE_DATA))
 
                 ' The running count is also the next index, so enumeration stops at the first
                 ' index with no interface.
-                If Not SDD_SetupDiEnumDeviceInterfaces(hSet, IntPtr.Zero, classGuid, CUInt(cnt), ifd) Then Exit While
+                If Not SetupDiEnumDeviceInterfaces(hSet, IntPtr.Zero, classGuid, CUInt(cnt), ifd) Then Exit While
                 cnt += 1
             End While
             Return cnt
         Finally
-            SDD_SetupDiDestroyDeviceInfoList(hSet)
+            SetupDiDestroyDeviceInfoList(hSet)
         End Try
     End Function
 
     Public Shared Function GetPnpDeviceIdOfPhysicalDrive(index As Integer) As String
         ' for the physical drive given by the index parameter, get its PnP device ID ("" if not found)
         Dim hSet As IntPtr = IntPtr.Zero
-        Dim did As SDD_SP_DEVINFO_DATA = Nothing
+        Dim did As SP_DEVINFO_DATA = Nothing
         ' Matching is the same as in ReadDiskDriveInfoPhysical: device number, else the only disk.
         ' "" covers both a missing devnode and a failed ID read.
-        If Not FindDevNode(GUID_DEVINTERFACE_DISK_X, index, -1, hSet, did) Then Return ""
+        If Not FindDevNode(GUID_DEVINTERFACE_DISK, index, -1, hSet, did) Then Return ""
         Try
             Dim sb As New Text.StringBuilder(512)
-            If SDD_CM_Get_Device_ID(did.DevInst, sb, 512, 0) = 0 Then Return sb.ToString
+            If CM_Get_Device_ID(did.DevInst, sb, 512, 0) = 0 Then Return sb.ToString
             Return ""
         Finally
-            SDD_SetupDiDestroyDeviceInfoList(hSet)
+            SetupDiDestroyDeviceInfoList(hSet)
         End Try
     End Function
 
@@ -1247,7 +1247,7 @@ Public Class StorageDrive
         ' Opened with read and write access rather than through OpenDrive's zero-access handle,
         ' because the pass-through request is sent on this handle; if the open fails, False is
         ' returned with profile 0.
-        Dim hDevice As IntPtr = SDD_CreateFile("\\.\" & Char.ToUpper(L) & ":", &HC0000000UI, 3, IntPtr.Zero, 3, 0, IntPtr.Zero) 'GENERIC_READ|GENERIC_WRITE
+        Dim hDevice As IntPtr = CreateFile("\\.\" & Char.ToUpper(L) & ":", &HC0000000UI, 3, IntPtr.Zero, 3, 0, IntPtr.Zero) 'GENERIC_READ|GENERIC_WRITE
         If hDevice = New IntPtr(-1) Then Return False
 
         Dim ptrSize As Integer = IntPtr.Size
@@ -1282,7 +1282,7 @@ Public Class StorageDrive
             Dim ret As UInteger = 0
             ' The same header buffer is passed as input and output, so after the call its bytes
             ' hold the device's answer.
-            If Not SDD_DeviceIoControlBuf(hDevice, IOCTL_SCSI_PASS_THROUGH_DIRECT_X, buf, CUInt(sptdSize), buf, CUInt(sptdSize), ret, IntPtr.Zero) Then Return False
+            If Not DeviceIoControlBuf(hDevice, IOCTL_SCSI_PASS_THROUGH_DIRECT, buf, CUInt(sptdSize), buf, CUInt(sptdSize), ret, IntPtr.Zero) Then Return False
             ' A nonzero byte at offset 2 of the returned header counts as failure even though
             ' DeviceIoControl succeeded; profile then stays 0.
             If Runtime.InteropServices.Marshal.ReadByte(buf, 2) <> 0 Then Return False
@@ -1294,7 +1294,7 @@ Public Class StorageDrive
         Finally
             Runtime.InteropServices.Marshal.FreeHGlobal(buf)
             Runtime.InteropServices.Marshal.FreeHGlobal(dataBuf)
-            SDD_CloseHandle(hDevice)
+            CloseHandle(hDevice)
         End Try
     End Function
     Public Shared Function OpticalProfileName(p As Integer) As String
@@ -1423,7 +1423,7 @@ Public Class StorageDrive
         End Using
 
         'If it is pmem, then return True. 
-        If (FormFactor = 8 OrElse FormFactor = &HE) AndAlso BusType = 18 AndAlso SupportPMEMUsage Then     'Form of SCM : SCM Optimized (&H8) or SCM Supported (&HE)
+        If (FormFactor = 8 OrElse FormFactor = &HE) AndAlso BusType = DataAccess.BusInfo.STORAGE_BUS_TYPE.SCM AndAlso SupportPMEMUsage Then     'Form of SCM : SCM Optimized (&H8) or SCM Supported (&HE)
             Return True
         End If
         Return False                                             ' is not the case, so is not a SCM disk drive.

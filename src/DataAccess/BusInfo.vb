@@ -8,8 +8,8 @@ Public Class BusInfo
     MyBase.New("", "")
   End Sub
   ''' <summary>
-  ''' Values count up from 0, so Nvme is 17, the raw number IsBusSCM tests; inserting a member
-  ''' before it shifts that match.
+  ''' Values count up from 0, so SCM is 18, the bus type IsBusSCM tests; inserting a member before
+  ''' it shifts that match.
   ''' </summary>
   Public Enum STORAGE_BUS_TYPE As Byte
     Unknown
@@ -44,10 +44,10 @@ Public Class BusInfo
     ' PCI Express 2.0: 5 GT/s (0.5 GB/s per lane, ~500 MB/s after 8b/10b encoding)
     ' PCI Express 3.0: 8 GT/s (0.984 GB/s per lane, ~1 GB/s after 128b/130b encoding)
 
-    Dim generación = CInt(generacion)
+    Dim generationNumber = CInt(generacion)
     ' A numeric generation of 3 gives 210 * 4 = 840 MB/s per lane, so 3000 MB/s is about 3.6 lanes
     ' and rounds to 4.
-    Dim mbPerLane = 210 * Math.Pow(2, generación - 1)
+    Dim mbPerLane = 210 * Math.Pow(2, generationNumber - 1)
 
     ' Calcular el número de líneas necesarias
     Dim lanesNecesarias = mbPerSecond / mbPerLane

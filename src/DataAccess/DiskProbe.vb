@@ -556,10 +556,9 @@ Public Class DiskProbe
     End Using
 
 
-    ' All three tests must hold. 18 is the position of SCM in BusInfo.STORAGE_BUS_TYPE, so a bus
-    ' value of 17 (Nvme in that enum) does not pass. FormFactor is text, and comparing it with 8
-    ' and 14 converts it to a number.
-    If (FormFactor = 8 OrElse FormFactor = 14) AndAlso BusType = 18 AndAlso scm Then
+    ' All three tests must hold, so an Nvme bus does not pass. FormFactor is text, and comparing
+    ' it with 8 and 14 converts it to a number.
+    If (FormFactor = 8 OrElse FormFactor = 14) AndAlso BusType = BusInfo.STORAGE_BUS_TYPE.SCM AndAlso scm Then
       Return True
     End If
     ' Reached when any test fails, including when no disk matched DI.

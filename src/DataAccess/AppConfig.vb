@@ -138,7 +138,7 @@ Public Class AppConfig
                 If Not overwrite AndAlso File.Exists(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", "")) Then Continue For
                 Using resourceStream As IO.Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(ResourceName)
                     If resourceStream IsNot Nothing Then
-                        Using fileStream As New FileStream(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", ""), FileMode.Create, FileAccess.Write)
+                        Using fileStream As New FileStream(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", ""), FileMode.Create, FileAccess.Write)
                             resourceStream.CopyTo(fileStream)
                         End Using
                     End If
@@ -224,58 +224,56 @@ Public Class AppConfig
 
         If Not Directory.Exists(WorkDirectory) Then Directory.CreateDirectory(WorkDirectory)
 
-        Dim DstFName As String = "d3l.exe"
+        Dim DstFName As String
 
         For Each ResourceName In Reflection.Assembly.GetExecutingAssembly.GetManifestResourceNames
 
-            If Not (CBool(False) Or False.ToString.ToLower.Contains(".exe")) Then
-                If ResourceName.EndsWith(".resources", StringComparison.OrdinalIgnoreCase) Then Continue For
+            If ResourceName.EndsWith(".resources", StringComparison.OrdinalIgnoreCase) Then Continue For
 
-                If OIE = False Then
+            If OIE = False Then
 
-                    If FIFA = False And ResourceName.ToLower.Contains("fifa") Then Continue For
-                    If EMX = False And ResourceName.ToLower.Contains("emx") Then Continue For
-                    If DSPD_32L = False And ResourceName.ToLower.Contains("diskspd32l") Then Continue For
-                    If DSPD_64L = False And ResourceName.ToLower.Contains("diskspd64l") Then Continue For
-                    If MI3 = False And ResourceName.ToLower.Contains("mediainfo32") Then Continue For
-                    If MI6 = False And ResourceName.ToLower.Contains("mediainfo64") Then Continue For
-                    If ZEI3 = False And ResourceName.ToLower.Contains("zei3.zip") Then Continue For
-                    If ZEI6 = False And ResourceName.ToLower.Contains("zei6.zip") Then Continue For
-                    If FMG = False And ResourceName.ToLower.Contains("ffmpeg") Then Continue For
-                    If FPL = False And ResourceName.ToLower.Contains("ffplay") Then Continue For
-                    If FPR = False And ResourceName.ToLower.Contains("ffprobe") Then Continue For
+                If FIFA = False And ResourceName.ToLower.Contains("fifa") Then Continue For
+                If EMX = False And ResourceName.ToLower.Contains("emx") Then Continue For
+                If DSPD_32L = False And ResourceName.ToLower.Contains("diskspd32l") Then Continue For
+                If DSPD_64L = False And ResourceName.ToLower.Contains("diskspd64l") Then Continue For
+                If MI3 = False And ResourceName.ToLower.Contains("mediainfo32") Then Continue For
+                If MI6 = False And ResourceName.ToLower.Contains("mediainfo64") Then Continue For
+                If ZEI3 = False And ResourceName.ToLower.Contains("zei3.zip") Then Continue For
+                If ZEI6 = False And ResourceName.ToLower.Contains("zei6.zip") Then Continue For
+                If FMG = False And ResourceName.ToLower.Contains("ffmpeg") Then Continue For
+                If FPL = False And ResourceName.ToLower.Contains("ffplay") Then Continue For
+                If FPR = False And ResourceName.ToLower.Contains("ffprobe") Then Continue For
 
-                End If
-
-                ' Later matches override earlier ones. A resource matching none of these names
-                ' keeps its own name, without the assembly prefix.
-                DstFName = ResourceName
-                If ResourceName.ToLower.Contains("fifa") Then DstFName = "fifa.exe"
-                If ResourceName.ToLower.Contains("emx") Then DstFName = "emx.exe"
-
-                If ResourceName.ToLower.Contains("diskspd32l") Then DstFName = "d3l.exe"
-                If ResourceName.ToLower.Contains("diskspd64l") Then DstFName = "d6l.exe"
-
-                If ResourceName.ToLower.Contains("mediainfo32") Then DstFName = "mi3.exe"
-                If ResourceName.ToLower.Contains("mediainfo64") Then DstFName = "mi6.exe"
-
-                If ResourceName.ToLower.Contains("zei3") Then DstFName = "zei3.zip"
-                If ResourceName.ToLower.Contains("zei6") Then DstFName = "zei6.zip"
-
-                If ResourceName.ToLower.Contains("ffmpeg") Then DstFName = "pmf.exe"
-                If ResourceName.ToLower.Contains("ffplay") Then DstFName = "pfy.exe"
-                If ResourceName.ToLower.Contains("ffprobe") Then DstFName = "rbp.exe"
-
-                If OIE = False AndAlso File.Exists(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", "")) Then Continue For
-
-                Using resourceStream As IO.Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(ResourceName)
-                    If resourceStream IsNot Nothing Then
-                        Using fileStream As New FileStream(Path.Combine(WorkDirectory, DstFName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", ""), FileMode.Create, FileAccess.Write)
-                            resourceStream.CopyTo(fileStream)
-                        End Using
-                    End If
-                End Using
             End If
+
+            ' Later matches override earlier ones. A resource matching none of these names
+            ' keeps its own name, without the assembly prefix.
+            DstFName = ResourceName
+            If ResourceName.ToLower.Contains("fifa") Then DstFName = "fifa.exe"
+            If ResourceName.ToLower.Contains("emx") Then DstFName = "emx.exe"
+
+            If ResourceName.ToLower.Contains("diskspd32l") Then DstFName = "d3l.exe"
+            If ResourceName.ToLower.Contains("diskspd64l") Then DstFName = "d6l.exe"
+
+            If ResourceName.ToLower.Contains("mediainfo32") Then DstFName = "mi3.exe"
+            If ResourceName.ToLower.Contains("mediainfo64") Then DstFName = "mi6.exe"
+
+            If ResourceName.ToLower.Contains("zei3") Then DstFName = "zei3.zip"
+            If ResourceName.ToLower.Contains("zei6") Then DstFName = "zei6.zip"
+
+            If ResourceName.ToLower.Contains("ffmpeg") Then DstFName = "pmf.exe"
+            If ResourceName.ToLower.Contains("ffplay") Then DstFName = "pfy.exe"
+            If ResourceName.ToLower.Contains("ffprobe") Then DstFName = "rbp.exe"
+
+            If OIE = False AndAlso File.Exists(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", "")) Then Continue For
+
+            Using resourceStream As IO.Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(ResourceName)
+                If resourceStream IsNot Nothing Then
+                    Using fileStream As New FileStream(Path.Combine(WorkDirectory, DstFName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", ""), FileMode.Create, FileAccess.Write)
+                        resourceStream.CopyTo(fileStream)
+                    End Using
+                End If
+            End Using
         Next
 
         'extract zipped exiftools and remove em
@@ -286,36 +284,36 @@ Public Class AppConfig
             If Not ZEI3 And ResourceName.ToLower.Contains("zei3.zip") Then Continue For
             If Not ZEI6 And ResourceName.ToLower.Contains("zei6.zip") Then Continue For
 
-            If ResourceName.ToLower.Contains("zei3.zip") = CBool(1) Then
-                If Not File.Exists(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", "")) Then Continue For
+            If ResourceName.ToLower.Contains("zei3.zip") Then
+                If Not File.Exists(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", "")) Then Continue For
 
                 ' Extraction is skipped when either the unpacked folder or its renamed form
                 ' already exists. ExtractToDirectory throws if any target file already exists.
-                If ResourceName.ToLower.Contains("zei3.zip") AndAlso (Not Directory.Exists(Path.Combine({WorkDirectory & "\exiftool-13.59_32"})) And (Not Directory.Exists(Path.Combine({WorkDirectory & "\zei3"})))) Then
-                    ZipFile.ExtractToDirectory(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", ""), Path.Combine({WorkDirectory}))
+                If ResourceName.ToLower.Contains("zei3.zip") AndAlso (Not Directory.Exists(WorkDirectory & "\exiftool-13.59_32") And (Not Directory.Exists(WorkDirectory & "\zei3"))) Then
+                    ZipFile.ExtractToDirectory(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", ""), WorkDirectory)
                 End If
 
-                If (Not Directory.Exists(Path.Combine({WorkDirectory & "\zei3"}))) Then
+                If (Not Directory.Exists(WorkDirectory & "\zei3")) Then
 
                     ' The unpacked folder is renamed to the short name other code expects.
-                    Directory.Move(Path.Combine({WorkDirectory & "\exiftool-13.59_32"}), Path.Combine({WorkDirectory & "\zei3"}))
+                    Directory.Move(WorkDirectory & "\exiftool-13.59_32", WorkDirectory & "\zei3")
 
                 End If
-                File.Delete(Path.Combine(WorkDirectory, (ResourceName.Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", ""))))
+                File.Delete(Path.Combine(WorkDirectory, (ResourceName.Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", ""))))
             End If
 
-            If ResourceName.ToLower.Contains("zei6.zip") = CBool(1) Then
-                If Not File.Exists(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", "")) Then Continue For
-                If ResourceName.ToLower.Contains("zei6.zip") AndAlso (Not Directory.Exists(Path.Combine({WorkDirectory & "\exiftool-13.59_64"})) And (Not Directory.Exists(Path.Combine({WorkDirectory & "\zei6"})))) Then
-                    ZipFile.ExtractToDirectory(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", ""), Path.Combine({WorkDirectory}))
+            If ResourceName.ToLower.Contains("zei6.zip") Then
+                If Not File.Exists(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", "")) Then Continue For
+                If ResourceName.ToLower.Contains("zei6.zip") AndAlso (Not Directory.Exists(WorkDirectory & "\exiftool-13.59_64") And (Not Directory.Exists(WorkDirectory & "\zei6"))) Then
+                    ZipFile.ExtractToDirectory(Path.Combine(WorkDirectory, ResourceName).Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", ""), WorkDirectory)
                 End If
                 ' Here the archive is deleted before the folder is renamed, the reverse of the
                 ' 32-bit branch.
-                File.Delete(Path.Combine(WorkDirectory, (ResourceName.Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & "." & "", ""))))
+                File.Delete(Path.Combine(WorkDirectory, (ResourceName.Replace(Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".", ""))))
 
-                If (Not Directory.Exists(Path.Combine({WorkDirectory & "\zei6"}))) Then
+                If (Not Directory.Exists(WorkDirectory & "\zei6")) Then
 
-                    Directory.Move(Path.Combine({WorkDirectory & "\exiftool-13.59_64"}), Path.Combine({WorkDirectory & "\zei6"}))
+                    Directory.Move(WorkDirectory & "\exiftool-13.59_64", WorkDirectory & "\zei6")
 
                 End If
 
@@ -334,18 +332,18 @@ Public Class AppConfig
 
         ' File.Delete does not fail when the file is missing, but it throws when WorkDirectory
         ' does not exist.
-        If FIFA = True Then File.Delete(Path.Combine({WorkDirectory}) & "/fifa.exe")
-        If EMX = True Then File.Delete(Path.Combine({WorkDirectory}) & "/emx.exe")
-        If DSPD_32L = True Then File.Delete(Path.Combine({WorkDirectory}) & "/d3l.exe")
-        If DSPD_64L = True Then File.Delete(Path.Combine({WorkDirectory}) & "/d6l.exe")
-        If MI3 = True Then File.Delete(Path.Combine({WorkDirectory}) & "/mi3.exe")
-        If MI6 = True Then File.Delete(Path.Combine({WorkDirectory}) & "/mi6.exe")
+        If FIFA = True Then File.Delete(WorkDirectory & "/fifa.exe")
+        If EMX = True Then File.Delete(WorkDirectory & "/emx.exe")
+        If DSPD_32L = True Then File.Delete(WorkDirectory & "/d3l.exe")
+        If DSPD_64L = True Then File.Delete(WorkDirectory & "/d6l.exe")
+        If MI3 = True Then File.Delete(WorkDirectory & "/mi3.exe")
+        If MI6 = True Then File.Delete(WorkDirectory & "/mi6.exe")
         ' The exif tools stand unpacked in their folders.
-        If ZEI3 = True AndAlso Directory.Exists(Path.Combine({WorkDirectory}) & "/zei3") Then Directory.Delete(Path.Combine({WorkDirectory}) & "/zei3", True)
-        If ZEI6 = True AndAlso Directory.Exists(Path.Combine({WorkDirectory}) & "/zei6") Then Directory.Delete(Path.Combine({WorkDirectory}) & "/zei6", True)
-        If FMG = True Then File.Delete(Path.Combine({WorkDirectory}) & "/pmf.exe")
-        If FPL = True Then File.Delete(Path.Combine({WorkDirectory}) & "/pfy.exe")
-        If FPR = True Then File.Delete(Path.Combine({WorkDirectory}) & "/rbp.exe")
+        If ZEI3 = True AndAlso Directory.Exists(WorkDirectory & "/zei3") Then Directory.Delete(WorkDirectory & "/zei3", True)
+        If ZEI6 = True AndAlso Directory.Exists(WorkDirectory & "/zei6") Then Directory.Delete(WorkDirectory & "/zei6", True)
+        If FMG = True Then File.Delete(WorkDirectory & "/pmf.exe")
+        If FPL = True Then File.Delete(WorkDirectory & "/pfy.exe")
+        If FPR = True Then File.Delete(WorkDirectory & "/rbp.exe")
 
         Return 1
     End Function

@@ -47,8 +47,7 @@ Public Class RuntimeHost
             If Not SystemUtils.IsAdminMode Then
                 Console.WriteLine("Some limitations will apply ... No internet publishing is possible.")
             End If
-            Dim Fresher = New Global.DataAccess.api.api
-            SystemUtils.PopulateObjectFromTable("DataAccess.RuntimeHost", Fresher.dba_Get(Nothing))
+            SystemUtils.PopulateObjectFromTable("DataAccess.RuntimeHost", New Global.DataAccess.api.api().dba_Get(Nothing))
             dba_Initiated = True
 
             Console.WriteLine("")

@@ -30,10 +30,10 @@ Namespace DataAccess
         ' SHARED PROPERTIES
         ' ==============================================================================================================
 
-        Public Shared ReadOnly Property IsInternet As Boolean = CTI() ' Represents if the pc being used is connected to the internet.
+        Public Shared ReadOnly Property IsInternet As Boolean = CheckInternet() ' Represents if the pc being used is connected to the internet.
 
         ' ==============================================================================================================
-        ' DECLARTIONS
+        ' DECLARATIONS
         ' ==============================================================================================================
 
         ' Used to get the DPI of the system.
@@ -55,7 +55,7 @@ Namespace DataAccess
         ' FUNCTIONS
         ' ==============================================================================================================
 
-        Private Shared Function CTI() As Boolean ' Checks if the pc being used is connected to the internet.
+        Private Shared Function CheckInternet() As Boolean ' Checks if the pc being used is connected to the internet.
             ' True when any network connection is up, which does not confirm a route to the
             ' internet.
             Return My.Computer.Network.IsAvailable
@@ -334,18 +334,18 @@ _1:             Next
                             ColumnNameLength = c.ColumnName.Length - 1 - NELenght + 1
                         End If
 
-                        Dim sHn As String = c.ColumnName
-                        Dim vHn As String = c.ColumnName.Substring(NELenght, ColumnNameLength).Replace("[", "").Replace("]", "").Replace(".", "_")
+                        Dim ColumnPath As String = c.ColumnName
+                        Dim PropertyName As String = c.ColumnName.Substring(NELenght, ColumnNameLength).Replace("[", "").Replace("]", "").Replace(".", "_")
 
                         ' When the table name followed by a dot appears in the column name, the
                         ' property name is taken from there on. Example: table "dst", column
                         ' "x.dst.size" gives "dst_size".
-                        If Not sHn.IndexOf(t.TableName + ".") < 0 Then
-                            sHn = c.ColumnName.Substring(sHn.IndexOf(t.TableName), sHn.Length - sHn.IndexOf(t.TableName))
-                            vHn = sHn.Replace("[", "").Replace("]", "").Replace(".", "_")
+                        If Not ColumnPath.IndexOf(t.TableName + ".") < 0 Then
+                            ColumnPath = c.ColumnName.Substring(ColumnPath.IndexOf(t.TableName), ColumnPath.Length - ColumnPath.IndexOf(t.TableName))
+                            PropertyName = ColumnPath.Replace("[", "").Replace("]", "").Replace(".", "_")
                         End If
 
-                        If (pro.Name() = vHn) Then
+                        If (pro.Name() = PropertyName) Then
                             If (Not pro Is Nothing) AndAlso pro.CanWrite Then
                                 If Not r.Item(c) Is DBNull.Value Then
                                     Try

@@ -256,8 +256,7 @@ Namespace DataAccess
                         properties.Add(element)
                     End If
                 Next
-                Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                Return res
+                Return New PropertyDescriptorCollection(properties.ToArray)
             End Function
 
             'For expandable Object ....
@@ -299,8 +298,7 @@ Namespace DataAccess
                         properties.Add(element)
                     End If
                 Next
-                Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                Return res
+                Return New PropertyDescriptorCollection(properties.ToArray)
             End Function
 
             'For expandable Object ....
@@ -582,8 +580,7 @@ Namespace DataAccess
                 ''' grid's attribute filter, so BlockSize and Percentatje always both appear.
                 ''' </summary>
                 Public Overrides Function GetProperties(ByVal context As ITypeDescriptorContext, ByVal value As Object, ByVal attributes() As Attribute) As PropertyDescriptorCollection
-                    Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(GetType(BsSplitEntry))
-                    Return properties
+                    Return TypeDescriptor.GetProperties(GetType(BsSplitEntry))
                 End Function
 
                 ''' <summary>
@@ -859,8 +856,7 @@ Namespace DataAccess
                 ' Obtener las propiedades para mostrar en PropertyGrid
                 Public Overrides Function GetProperties(ByVal context As ITypeDescriptorContext, ByVal value As Object, ByVal attributes() As Attribute) As PropertyDescriptorCollection
                     ' Para obtener las propiedades de la subclase, aunque tengan atributos Browsable(False)
-                    Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(GetType(fia_s_IOType_Offset))
-                    Return properties
+                    Return TypeDescriptor.GetProperties(GetType(fia_s_IOType_Offset))
                 End Function
 
                 ' Para convertir la propiedad expandida
@@ -886,8 +882,7 @@ Namespace DataAccess
                 ' Obtener las propiedades para mostrar en PropertyGrid
                 Public Overrides Function GetProperties(ByVal context As ITypeDescriptorContext, ByVal value As Object, ByVal attributes() As Attribute) As PropertyDescriptorCollection
                     ' Para obtener las propiedades de la subclase, aunque tengan atributos Browsable(False)
-                    Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(GetType(fia_s_IOType_random_distribution))
-                    Return properties
+                    Return TypeDescriptor.GetProperties(GetType(fia_s_IOType_random_distribution))
                 End Function
 
                 ' Para convertir la propiedad expandida
@@ -972,8 +967,7 @@ Namespace DataAccess
                 ' Obtener las propiedades para mostrar en PropertyGrid
                 Public Overrides Function GetProperties(ByVal context As ITypeDescriptorContext, ByVal value As Object, ByVal attributes() As Attribute) As PropertyDescriptorCollection
                     ' Para obtener las propiedades de la subclase, aunque tengan atributos Browsable(False)
-                    Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(GetType(IntegerLimitedArray))
-                    Return properties
+                    Return TypeDescriptor.GetProperties(GetType(IntegerLimitedArray))
                 End Function
 
                 ' Para convertir la propiedad expandida
@@ -999,8 +993,7 @@ Namespace DataAccess
                 ' Obtener las propiedades para mostrar en PropertyGrid
                 Public Overrides Function GetProperties(ByVal context As ITypeDescriptorContext, ByVal value As Object, ByVal attributes() As Attribute) As PropertyDescriptorCollection
                     ' Para obtener las propiedades de la subclase, aunque tengan atributos Browsable(False)
-                    Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(GetType(RangeLimitedArray))
-                    Return properties
+                    Return TypeDescriptor.GetProperties(GetType(RangeLimitedArray))
                 End Function
 
                 ' Para convertir la propiedad expandida
@@ -1025,8 +1018,7 @@ Namespace DataAccess
                 ' Obtener las propiedades para mostrar en PropertyGrid
                 Public Overrides Function GetProperties(ByVal context As ITypeDescriptorContext, ByVal value As Object, ByVal attributes() As Attribute) As PropertyDescriptorCollection
                     ' Para obtener las propiedades de la subclase, aunque tengan atributos Browsable(False)
-                    Dim properties As PropertyDescriptorCollection = TypeDescriptor.GetProperties(GetType(BlockSizeSplitGroup))
-                    Return properties
+                    Return TypeDescriptor.GetProperties(GetType(BlockSizeSplitGroup))
                 End Function
 
                 ' Para convertir la propiedad expandida
@@ -1216,8 +1208,7 @@ Namespace DataAccess
                         End If
                     Next
 
-                    Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                    Return res
+                    Return New PropertyDescriptorCollection(properties.ToArray)
                 End Function
 
                 ' Para convertir el objeto expandible...
@@ -1249,8 +1240,7 @@ Namespace DataAccess
                         End If
                     Next
 
-                    Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                    Return res
+                    Return New PropertyDescriptorCollection(properties.ToArray)
                 End Function
 
                 ' Converting object for expandable display...
@@ -1281,8 +1271,7 @@ Namespace DataAccess
                         End If
                     Next
 
-                    Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                    Return res
+                    Return New PropertyDescriptorCollection(properties.ToArray)
                 End Function
 
                 ' Converting object for expandable display...
@@ -1435,8 +1424,7 @@ Namespace DataAccess
                         End If
                     Next
 
-                    Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                    Return res
+                    Return New PropertyDescriptorCollection(properties.ToArray)
                 End Function
 
                 ' Para convertir el objeto expandible...
@@ -1504,8 +1492,7 @@ Namespace DataAccess
                         End If
                     Next
 
-                    Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                    Return res
+                    Return New PropertyDescriptorCollection(properties.ToArray)
                 End Function
 
                 ' Para convertir el objeto expandible...
@@ -1653,8 +1640,7 @@ Namespace DataAccess
                         End If
                     Next
 
-                    Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                    Return res
+                    Return New PropertyDescriptorCollection(properties.ToArray)
                 End Function
 
                 ' Para convertir el objeto expandible...
@@ -1825,8 +1811,7 @@ Namespace DataAccess
                         End If
                     Next
 
-                    Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                    Return res
+                    Return New PropertyDescriptorCollection(properties.ToArray)
                 End Function
 
                 ' Para convertir el objeto expandible...
@@ -1858,8 +1843,7 @@ Namespace DataAccess
                         End If
                     Next
 
-                    Dim res As PropertyDescriptorCollection = New PropertyDescriptorCollection(properties.ToArray)
-                    Return res
+                    Return New PropertyDescriptorCollection(properties.ToArray)
                 End Function
 
                 ' Para convertir el objeto expandible...

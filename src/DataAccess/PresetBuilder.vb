@@ -41,32 +41,32 @@ Public Class PresetBuilder
     ''' by a space, which FillPreset adds after the last option; without one, IndexOf returns -1
     ''' and Substring throws.
     ''' </summary>
-    Private Function ReplaceSizeInCommand(CustomSizeInBytes As Long, D As String) As String
-        Dim IndexOfsize0 As Integer = D.IndexOf("--size=")
+    Private Function ReplaceSizeInCommand(CustomSizeInBytes As Long, Command As String) As String
+        Dim IndexOfsize0 As Integer = Command.IndexOf("--size=")
         If IndexOfsize0 >= 0 Then
-            Dim IndexOfsizeEnd As Integer = D.IndexOf(" ", IndexOfsize0)
-            Dim SizeToReplace As String = D.Substring(IndexOfsize0, IndexOfsizeEnd - IndexOfsize0)
+            Dim IndexOfsizeEnd As Integer = Command.IndexOf(" ", IndexOfsize0)
+            Dim SizeToReplace As String = Command.Substring(IndexOfsize0, IndexOfsizeEnd - IndexOfsize0)
             ' Example: with 2000000000 bytes, "--size=1g --bs=4k" becomes " --size=2000000000
             ' --bs=4k". The whole token, value included, is replaced wherever it appears, and the
             ' added leading space only doubles a separator.
-            D = D.Replace(SizeToReplace, " --size=" & CustomSizeInBytes)
+            Command = Command.Replace(SizeToReplace, " --size=" & CustomSizeInBytes)
         End If
 
-        Dim IndexOfsize1 As Integer = D.IndexOf("--filesize=")
+        Dim IndexOfsize1 As Integer = Command.IndexOf("--filesize=")
         If IndexOfsize1 >= 0 Then
-            Dim IndexOfsizeEnd As Integer = D.IndexOf(" ", IndexOfsize1)
-            Dim SizeToReplace As String = D.Substring(IndexOfsize1, IndexOfsizeEnd - IndexOfsize1)
-            D = D.Replace(SizeToReplace, " --filesize=" & CustomSizeInBytes)
+            Dim IndexOfsizeEnd As Integer = Command.IndexOf(" ", IndexOfsize1)
+            Dim SizeToReplace As String = Command.Substring(IndexOfsize1, IndexOfsizeEnd - IndexOfsize1)
+            Command = Command.Replace(SizeToReplace, " --filesize=" & CustomSizeInBytes)
         End If
 
-        Dim IndexOfsize2 As Integer = D.IndexOf("--io_size=")
+        Dim IndexOfsize2 As Integer = Command.IndexOf("--io_size=")
         If IndexOfsize2 >= 0 Then
-            Dim IndexOfsizeEnd As Integer = D.IndexOf(" ", IndexOfsize2)
-            Dim SizeToReplace As String = D.Substring(IndexOfsize2, IndexOfsizeEnd - IndexOfsize2)
-            D = D.Replace(SizeToReplace, " --io_size=" & CustomSizeInBytes)
+            Dim IndexOfsizeEnd As Integer = Command.IndexOf(" ", IndexOfsize2)
+            Dim SizeToReplace As String = Command.Substring(IndexOfsize2, IndexOfsizeEnd - IndexOfsize2)
+            Command = Command.Replace(SizeToReplace, " --io_size=" & CustomSizeInBytes)
         End If
 
-        Return D
+        Return Command
     End Function
 
 
@@ -75,26 +75,26 @@ Public Class PresetBuilder
     ''' next IndexOf call throws, and FillPreset treats the build as failed. The equals sign keeps
     ''' the search from matching --iodepth_batch_submit= or --iodepth_low=.
     ''' </summary>
-    Private Function ReplaceQueue(Queue As Byte, D As String) As String
-        Dim IndexOfQueue As Integer = D.IndexOf("--iodepth=")
-        Dim IndexOfWhiteSpace As Integer = D.IndexOf(" ", IndexOfQueue)
-        Dim QueueToReplace As String = D.Substring(IndexOfQueue, IndexOfWhiteSpace - IndexOfQueue)
+    Private Function ReplaceQueue(Queue As Byte, Command As String) As String
+        Dim IndexOfQueue As Integer = Command.IndexOf("--iodepth=")
+        Dim IndexOfWhiteSpace As Integer = Command.IndexOf(" ", IndexOfQueue)
+        Dim QueueToReplace As String = Command.Substring(IndexOfQueue, IndexOfWhiteSpace - IndexOfQueue)
 
-        D = D.Replace(QueueToReplace, " --iodepth=" & Queue)
-        Return D
+        Command = Command.Replace(QueueToReplace, " --iodepth=" & Queue)
+        Return Command
     End Function
 
     ''' <summary>
     ''' Same rule as ReplaceQueue: --numjobs= must be present and followed by a space, or the
     ''' exception ends up in FillPreset's catch.
     ''' </summary>
-    Private Function ReplaceThreads(Threads As Byte, D As String) As String
-        Dim IndexOfThreads As Integer = D.IndexOf("--numjobs=")
-        Dim IndexOfWhiteSpace As Integer = D.IndexOf(" ", IndexOfThreads)
-        Dim ThreadsToReplace As String = D.Substring(IndexOfThreads, IndexOfWhiteSpace - IndexOfThreads)
+    Private Function ReplaceThreads(Threads As Byte, Command As String) As String
+        Dim IndexOfThreads As Integer = Command.IndexOf("--numjobs=")
+        Dim IndexOfWhiteSpace As Integer = Command.IndexOf(" ", IndexOfThreads)
+        Dim ThreadsToReplace As String = Command.Substring(IndexOfThreads, IndexOfWhiteSpace - IndexOfThreads)
 
-        D = D.Replace(ThreadsToReplace, " --numjobs=" & Threads)
-        Return D
+        Command = Command.Replace(ThreadsToReplace, " --numjobs=" & Threads)
+        Return Command
     End Function
 
     ''' <summary>
@@ -104,17 +104,17 @@ Public Class PresetBuilder
     ''' from 0 to 255. A range such as "0-3" fails the conversion and the build is reported as
     ''' failed.
     ''' </summary>
-    Private Function ReplaceCores(Cores As Byte, D As String) As String
-        Dim IndexOfCores As Integer = D.IndexOf("--cpus_allowed=")
+    Private Function ReplaceCores(Cores As Byte, Command As String) As String
+        Dim IndexOfCores As Integer = Command.IndexOf("--cpus_allowed=")
         If IndexOfCores >= 0 Then
-            Dim IndexOfWhiteSpace As Integer = D.IndexOf(" ", IndexOfCores)
-            Dim CoresToReplace As String = D.Substring(IndexOfCores, IndexOfWhiteSpace - IndexOfCores)
-            D = D.Replace(CoresToReplace, " --cpus_allowed=" & Cores & " ")
+            Dim IndexOfWhiteSpace As Integer = Command.IndexOf(" ", IndexOfCores)
+            Dim CoresToReplace As String = Command.Substring(IndexOfCores, IndexOfWhiteSpace - IndexOfCores)
+            Command = Command.Replace(CoresToReplace, " --cpus_allowed=" & Cores & " ")
         Else
-            D = D & " --cpus_allowed=" & Cores & " "
+            Command = Command & " --cpus_allowed=" & Cores & " "
         End If
 
-        Return D
+        Return Command
     End Function
 
     ''' <summary>
@@ -122,16 +122,16 @@ Public Class PresetBuilder
     ''' gives each job clone its own file there instead of all clones sharing one file. With numjobs
     ''' of 0 or 1 the command comes back unchanged.
     ''' </summary>
-    Private Function ReplaceFilenames(D As String) As String
-        Dim CustomThreads As Byte = CommandRecord.GetParamValue("numjobs", D).ParamValue
+    Private Function ReplaceFilenames(Command As String) As String
+        Dim NumJobs As Byte = CommandRecord.GetParamValue("numjobs", Command).ParamValue
 
-        If CustomThreads <= 1 Then Return D
+        If NumJobs <= 1 Then Return Command
 
         ' Above one job, --filename= must be present and followed by a space, or the lookup
         ' throws. The filename FillPreset appends ends in a space, which meets this.
-        Dim IndexOfFilename As Integer = D.IndexOf("--filename=")
-        Dim IndexOfWhiteSpace As Integer = D.IndexOf(" ", IndexOfFilename)
-        Dim FilenameToReplace As String = D.Substring(IndexOfFilename, IndexOfWhiteSpace - IndexOfFilename).Trim
+        Dim IndexOfFilename As Integer = Command.IndexOf("--filename=")
+        Dim IndexOfWhiteSpace As Integer = Command.IndexOf(" ", IndexOfFilename)
+        Dim FilenameToReplace As String = Command.Substring(IndexOfFilename, IndexOfWhiteSpace - IndexOfFilename).Trim
 
         Dim IndexOfLastDot As Byte = FilenameToReplace.LastIndexOf(".")
         Dim FilenameWithoutExtension As String = FilenameToReplace.Substring("--filename=".Length, FilenameToReplace.Length - "--filename=".Length - 4)
@@ -143,9 +143,9 @@ Public Class PresetBuilder
         Dim Directory As String = IO.Path.GetDirectoryName(FilenameWithoutPrefix.Replace("\:", ":"))
         ' Example: "--filename=D\:\seq.bin" gives "D:\seq.bin", then the directory "D:\", and the
         ' option becomes "--directory=D\:\".
-        D = D.Replace(FilenameToReplace, "--directory=" & Directory.Replace(":", "\:"))
+        Command = Command.Replace(FilenameToReplace, "--directory=" & Directory.Replace(":", "\:"))
 
-        Return D
+        Return Command
     End Function
 
     ''' <summary>

@@ -31,7 +31,7 @@ Public Class BenchmarkResult
     Public Sub New()
     End Sub
 
-    Public Sub New(DUI_ As DeviceRecord, bes_ As DiskInfo, prs_ As DiskTest, dba_dbd_env_osm_com_dui_bes_prs_cre_ID_ As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyAverage_NS As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyMax_NS As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyMin_NS As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSAverage As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMax As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_IOPS As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthAverage_KB As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthMax_KB As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthMin_KB As Integer)
+    Public Sub New(DUI_ As DeviceRecord, bes_ As DiskInfo, prs_ As DiskTest, dba_dbd_env_osm_com_dui_bes_prs_cre_ID_ As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyAverage_NS As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyMax_NS As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyMin_NS As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSAverage As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMax As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMin As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthAverage_KB As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthMax_KB As Integer, dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthMin_KB As Integer)
         dba_dbd_env_osm_com_dui_bes_prs_cre_ID = dba_dbd_env_osm_com_dui_bes_prs_cre_ID_
         ' The references, and from the test record its release; then the measured values.
         Me.dba_dbd_env_osm_com_dui = DUI_
@@ -42,7 +42,7 @@ Public Class BenchmarkResult
         Me.dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyMin_NS = dba_dbd_env_osm_com_dui_bes_prs_cre_LatencyMin_NS
         Me.dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSAverage = dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSAverage
         Me.dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMax = dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMax
-        Me.dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMin = dba_dbd_env_osm_com_dui_bes_prs_cre_IOPS
+        Me.dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMin = dba_dbd_env_osm_com_dui_bes_prs_cre_IOPSMin
         Me.dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthAverage_KB = dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthAverage_KB
         Me.dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthMax_KB = dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthMax_KB
         Me.dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthMin_KB = dba_dbd_env_osm_com_dui_bes_prs_cre_BandwidthMin_KB

@@ -55,7 +55,7 @@ Namespace DataAccess
       Me.dba_enu_cpu_sct_ID = dba_enu_cpu_sct_ID_
       Me.dba_enu_cpu_sct_cpm_ID = dba_enu_cpu_sct_cpm_ID_
       ' The motherboard parameter dba_enu_chp_mob_ID_ and the memory type parameter dba_enu_met_ID_
-      ' fill renamed properties. Callers must keep the positional order.
+      ' fill MotherboardId and MemoryTypeId. Callers must keep the positional order.
       Me.MotherboardId = dba_enu_chp_mob_ID_
       Me.dba_enu_ifc_gpu_ID = dba_enu_ifc_gpu_ID_
       Me.MemoryTypeId = dba_enu_met_ID_

@@ -18,7 +18,7 @@ Public Class DeviceRecord : Inherits OsComponent
     ''' Seven Long parameters in a row mean swapped arguments compile without error, so keep the
     ''' order matching the properties.
     ''' </summary>
-    Public Sub New(dba_dbd_ID_ As Integer, dba_dbd_env_ID_ As Integer, dba_enu_osm_ID_ As Byte, dba_enu_osm_com_ID_ As Long, dba_dbd_env_osm_com_dui_Version_ As Long, dba_dbd_env_osm_com_dui_Size_ As Long, dba_dbd_env_osm_com_dui_StorageDeviceIdOffset_ As Long, dba_dbd_env_osm_com_dui_StorageDeviceOffset_ As Long, dba_dbd_env_osm_com_dui_DriveLayoutSignatureOffset_ As Long, dba_dbd_env_osm_com_dui_ID_ As Long, D_ As Core.DiskNative)
+    Public Sub New(dba_dbd_ID_ As Integer, dba_dbd_env_ID_ As Integer, dba_enu_osm_ID_ As Byte, dba_enu_osm_com_ID_ As Long, dba_dbd_env_osm_com_dui_Version_ As Long, dba_dbd_env_osm_com_dui_Size_ As Long, dba_dbd_env_osm_com_dui_StorageDeviceIdOffset_ As Long, dba_dbd_env_osm_com_dui_StorageDeviceOffset_ As Long, dba_dbd_env_osm_com_dui_DriveLayoutSignatureOffset_ As Long, dba_dbd_env_osm_com_dui_ID_ As Long, Signature_ As Core.DiskNative)
         ' These four members are inherited, not declared in DeviceRecord.
         dba_dbd_ID = dba_dbd_ID_
         dba_dbd_env_ID = dba_dbd_env_ID_
@@ -30,7 +30,7 @@ Public Class DeviceRecord : Inherits OsComponent
         dba_dbd_env_osm_com_dui_StorageDeviceOffset = dba_dbd_env_osm_com_dui_StorageDeviceOffset_
         dba_dbd_env_osm_com_dui_DriveLayoutSignatureOffset = dba_dbd_env_osm_com_dui_DriveLayoutSignatureOffset_
         dba_dbd_env_osm_com_dui_ID = dba_dbd_env_osm_com_dui_ID_
-        Signature = D_
+        Signature = Signature_
     End Sub
 End Class
 End Namespace

@@ -23,7 +23,7 @@ Public Class DriveTests
         Assert.Contains(StorageDrive.MediaTypeCode, {"3", "4", "5"})
         Assert.Equal(3US, StorageDrive.Cap(0))
         Assert.False(DataAccess.DiskProbe.IsBusSCM(17, 0))
-        Assert.Equal(StorageDrive.MediaTypeCode, DataAccess.DiskProbe.MediaType2)
+        Assert.Equal(StorageDrive.MediaTypeCode, DataAccess.DiskProbe.MediaTypeCode)
         Assert.False(StorageDrive.IsBusSCM(18, 0))
     End Sub
 End Class

@@ -489,14 +489,14 @@ Public Class DiskProbe
   ''' Filled from the MediaType of MSFT_PhysicalDisk as decimal text. Like FormFactor, it is shared
   ''' and kept from an earlier call when no row matches.
   ''' </summary>
-  Public Shared Property MediaType2 As String
+  Public Shared Property MediaTypeCode As String
   ''' <summary>
   ''' Holds the raw Capabilities array of the last Win32_DiskDrive row read, or Nothing when WMI
   ''' returns no array. The result of IsBusSCM does not depend on it.
   ''' </summary>
   Public Shared Property Cap As UInt16()
   ''' <summary>
-  ''' Returns True only when the disk reports form factor 8 or 14, BusType is 18 and one of its
+  ''' Returns True only when the disk reports form factor 8 or 14, BusType is SCM and one of its
   ''' supported usages is 4. It has no As clause, so the Boolean reaches callers boxed as Object. DI
   ''' picks the disk in both classes: as the DeviceID string of MSFT_PhysicalDisk and as the numeric
   ''' Index of Win32_DiskDrive. WMI errors are not caught here and reach the caller.
@@ -511,7 +511,7 @@ Public Class DiskProbe
         ' Convert.ToInt32 maps a null property to 0, so a disk without MediaType stores "0" rather
         ' than Nothing. Unlike FormFactor, a value that cannot be converted throws out of the
         ' method.
-        MediaType2 = Convert.ToInt32(obj("MediaType"))
+        MediaTypeCode = Convert.ToInt32(obj("MediaType"))
         Try
           ' A null FormFactor also converts to 0, so the Catch runs only for values
           ' Convert.ToInt32 rejects. This keeps one bad field from aborting the whole probe.

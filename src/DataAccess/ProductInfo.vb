@@ -348,9 +348,9 @@ End Class
         End Structure
 
         Private Shared Function GetFileInformation(ByVal path As String) As BY_HANDLE_FILE_INFORMATION
-            ' Access 0 asks only for metadata, share 3 is read plus write, 3 is OPEN_EXISTING; the
-            ' backup-semantics flag lets a directory be opened as well as a file.
-            Dim hFile As IntPtr = CreateFile(path, 0, 3, IntPtr.Zero, 3, &H2000000, IntPtr.Zero) ' FILE_FLAG_BACKUP_SEMANTICS = 0x02000000
+            ' Access 0 asks only for metadata; the backup-semantics flag lets a directory be opened
+            ' as well as a file.
+            Dim hFile As IntPtr = CreateFile(path, 0, FILE_SHARE_READ Or FILE_SHARE_WRITE, IntPtr.Zero, OPEN_EXISTING, &H2000000, IntPtr.Zero) ' FILE_FLAG_BACKUP_SEMANTICS = 0x02000000
             If hFile <> CType(-1, IntPtr) Then
                 Dim fileInfo As New BY_HANDLE_FILE_INFORMATION
                 If GetFileInformationByHandle(hFile, fileInfo) Then

@@ -270,19 +270,19 @@ Namespace DataAccess
                     For Each pro As System.Reflection.PropertyInfo In clz.GetProperties(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
                         Dim StrFromNE As Integer = 0
                         If c.ColumnName.Split(".").Count >= 3 Then StrFromNE = c.ColumnName.LastIndexOf(".")
-                        Dim NELenght As Integer = 0
+                        Dim NELength As Integer = 0
                         If c.ColumnName.Split(".").Count >= 3 Then
-                            NELenght = c.ColumnName.ToString.Length - 1 - (StrFromNE - 1) + 1
+                            NELength = c.ColumnName.ToString.Length - 1 - (StrFromNE - 1) + 1
                         End If
                         Dim ColumnNameLength As Integer = c.ColumnName.Length
                         If c.ColumnName.Split(".").Count >= 3 Then
-                            ColumnNameLength = c.ColumnName.Length - 1 - NELenght + 1
+                            ColumnNameLength = c.ColumnName.Length - 1 - NELength + 1
                         End If
 
                         ' Names with fewer than three dot-separated parts are matched whole, with
                         ' brackets dropped and dots made underscores, so "[t].[x]" gives "t_x".
                         ' With three parts, "a.b.c" gives "_c".
-                        If (pro.Name() = c.ColumnName.Substring(NELenght, ColumnNameLength).Replace("[", "").Replace("]", "").Replace(".", "_")) Then
+                        If (pro.Name() = c.ColumnName.Substring(NELength, ColumnNameLength).Replace("[", "").Replace("]", "").Replace(".", "_")) Then
                             If (Not pro Is Nothing) AndAlso pro.CanWrite Then
                                 If Not r.Item(c) Is DBNull.Value Then
                                     Try
@@ -300,10 +300,10 @@ Namespace DataAccess
                             End If
                             ' After the first matching property, this jumps to the next column.
                             ' The label sits on the column loop's Next.
-                            GoTo _1
+                            GoTo NextColumn
                         End If
                     Next
-_1:             Next
+NextColumn:     Next
             Next
         End Sub
 
@@ -325,17 +325,17 @@ _1:             Next
                         Dim StrFromNE As Integer = 0
                         If c.ColumnName.Split(".").Count >= 3 Then StrFromNE = c.ColumnName.LastIndexOf(".")
                         Dim AfterNS As Byte = c.ColumnName.Split(".").Count
-                        Dim NELenght As Integer = 0
+                        Dim NELength As Integer = 0
                         If c.ColumnName.Split(".").Count >= 3 Then
-                            NELenght = c.ColumnName.ToString.Length - 1 - (StrFromNE - 1) + 1 + AfterNS
+                            NELength = c.ColumnName.ToString.Length - 1 - (StrFromNE - 1) + 1 + AfterNS
                         End If
                         Dim ColumnNameLength As Integer = c.ColumnName.Length
                         If c.ColumnName.Split(".").Count >= 3 Then
-                            ColumnNameLength = c.ColumnName.Length - 1 - NELenght + 1
+                            ColumnNameLength = c.ColumnName.Length - 1 - NELength + 1
                         End If
 
                         Dim ColumnPath As String = c.ColumnName
-                        Dim PropertyName As String = c.ColumnName.Substring(NELenght, ColumnNameLength).Replace("[", "").Replace("]", "").Replace(".", "_")
+                        Dim PropertyName As String = c.ColumnName.Substring(NELength, ColumnNameLength).Replace("[", "").Replace("]", "").Replace(".", "_")
 
                         ' When the table name followed by a dot appears in the column name, the
                         ' property name is taken from there on. Example: table "dst", column
@@ -360,10 +360,10 @@ _1:             Next
                                     End Try
                                 End If
                             End If
-                            GoTo _1
+                            GoTo NextColumn
                         End If
                     Next
-_1:             Next
+NextColumn:     Next
             Next
         End Sub
 
